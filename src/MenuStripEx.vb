@@ -1,0 +1,3 @@
+Public Class MenuStripEx
+    Inherits MenuStrip
+End Class

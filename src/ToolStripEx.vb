@@ -1,0 +1,3 @@
+Public Class ToolStripEx
+    Inherits ToolStrip
+End Class

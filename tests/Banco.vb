@@ -1,0 +1,18 @@
+' The tests share the program's one connection, as the program does, so they run one at a time.
+<CollectionDefinition("banco", DisableParallelization:=True)>
+Public Class BancoCollection
+    Implements ICollectionFixture(Of Banco)
+End Class
+
+Public Class Banco
+    Public Sub New()
+        If classMySQL.dbConnection.State <> 1 Then Assert.True(classMySQL.Conectar(), "no connection to the test database")
+    End Sub
+
+    ' The first column of the first row of a query.
+    Public Shared Function Valor(sql As String) As Object
+        Dim rs As New ADODB.Recordset
+        Assert.True(classMySQL.Consultar(sql, rs))
+        Return If(rs.RecordCount = 0, Nothing, rs.Fields(0).Value)
+    End Function
+End Class
