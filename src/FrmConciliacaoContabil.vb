@@ -667,7 +667,7 @@ Public Class FrmConciliacaoContabil
         ' DateSerial rolls month 13 into January of the next year, and the day before the first of
         ' that month is the last day. 02/2024 gives 29 and 12/2024 gives 31.
         Dim d As Date = DateSerial(ano, mes + 1, 1)
-        Dim dia As Integer = Day(DateSerial(Year(d), Month(d), Day(d) - 1))
+        Dim dia As Integer = DateAndTime.Day(DateSerial(Year(d), Month(d), DateAndTime.Day(d) - 1))
         Return dia
     End Function
 

@@ -1,3 +1,7 @@
 Public Class ToolStripEx
     Inherits ToolStrip
+
+    Public Sub New()
+        MyBase.New()
+    End Sub
 End Class

@@ -600,7 +600,7 @@ Public Class frmCadastroPlanoContasDemonstrativo
             excelFile.Worksheets(0).Cells("A1").Style.Font.Size = 320
             excelFile.Worksheets(0).Cells("A1").Style.Font.Italic = True
             excelFile.Worksheets(0).Cells("A1").Style.Font.Weight = ExcelFont.BoldWeight
-            excelFile.Worksheets(0).Cells("A1").Value = Modulos.modLocal.BuscarDadosEmpresa("razao_social")
+            excelFile.Worksheets(0).Cells("A1").Value = modLocal.BuscarDadosEmpresa("razao_social")
             excelFile.Worksheets(0).Cells.GetSubrange("A1", vCol & "1").SetBorders(MultipleBorders.Top, Color.Black, LineStyle.Thin)
             excelFile.Worksheets(0).Cells.GetSubrange("A1", vCol & "1").SetBorders(MultipleBorders.Bottom, Color.Black, LineStyle.Thin)
 

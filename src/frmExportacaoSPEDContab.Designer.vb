@@ -68,7 +68,7 @@ Partial Class frmExportacaoSPEDContab
         Me.dtpAnoRef = New System.Windows.Forms.DateTimePicker
         Me.GroupBox11 = New System.Windows.Forms.GroupBox
         Me.txtVersaoArquivo = New System.Windows.Forms.TextBox
-        Me.ToolStrip1 = New Modulos.ToolStripEx
+        Me.ToolStrip1 = New ToolStripEx
         Me.btProcessar = New System.Windows.Forms.ToolStripButton
         Me.btAnalisarContas = New System.Windows.Forms.ToolStripButton
         Me.btAjuste = New System.Windows.Forms.ToolStripButton

@@ -485,8 +485,8 @@ Public Class frmPrincipal
         e.Graphics.DrawImage(My.Resources.drarorix_logo, Me.ClientSize.Width - My.Resources.drarorix_logo.Width - 10, Me.ClientSize.Height - My.Resources.drarorix_logo.Height - 10 - 22, My.Resources.drarorix_logo.Width, My.Resources.drarorix_logo.Height)
         e.Graphics.DrawImage(logoEmpresa, 10, Me.ClientSize.Height - logoEmpresa.Height - 10 - StatusStrip1.Height, logoEmpresa.Width, logoEmpresa.Height)
         e.Graphics.DrawImage(My.Resources.logo_ctb,
-                             (Me.ClientSize.Width / 2) - (My.Resources.logo_ctb.Width / 2),
-                             (Me.ClientSize.Height / 2) - (My.Resources.logo_ctb.Height / 2),
+                             (Me.ClientSize.Width \ 2) - (My.Resources.logo_ctb.Width \ 2),
+                             (Me.ClientSize.Height \ 2) - (My.Resources.logo_ctb.Height \ 2),
                              My.Resources.logo_ctb.Width, My.Resources.logo_ctb.Height)
 
     End Sub
