@@ -1,6 +1,6 @@
-Imports CTB.NET.Modulos.classPrincipal
+Imports Modulos.classPrincipal
 Imports CTB.NET.modLocal
-Imports CTB.NET.Modulos.classMySQL
+Imports Modulos.classMySQL
 
 Partial Public Class frmRelBalancete
     Inherits System.Windows.Forms.Form

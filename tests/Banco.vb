@@ -6,6 +6,12 @@ End Class
 
 Public Class Banco
     Public Sub New()
+        If Reflection.Assembly.GetEntryAssembly() Is Nothing Then AppDomain.CurrentDomain.ExecuteAssembly(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Entrada.exe"))
+        Garantir()
+    End Sub
+
+    ' The program closes the connection when its main window closes; the next test reopens it.
+    Public Sub Garantir()
         If classMySQL.dbConnection.State <> 1 Then Assert.True(classMySQL.Conectar(), "no connection to the test database")
     End Sub
 

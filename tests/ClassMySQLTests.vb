@@ -1,6 +1,7 @@
 <Collection("banco")>
 Public Class ClassMySQLTests
     Public Sub New(banco As Banco)
+        banco.Garantir()
     End Sub
 
     <Fact>

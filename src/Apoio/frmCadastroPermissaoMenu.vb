@@ -3,14 +3,14 @@
 Public Class frmCadastroPermissaoMenu
     Inherits Form
 
-    Private ReadOnly menu As MenuStrip
+    Private ReadOnly menuSistema As MenuStrip
     Private ReadOnly cboPerfil As New ComboBox With {.Name = "cboPerfil", .Dock = DockStyle.Top, .DropDownStyle = ComboBoxStyle.DropDownList}
     Private ReadOnly clbMenus As New CheckedListBox With {.Name = "clbMenus", .Dock = DockStyle.Fill, .CheckOnClick = True}
     Private ReadOnly btSalvar As New Button With {.Name = "btSalvar", .Text = "&Salvar", .Dock = DockStyle.Bottom}
     Private ReadOnly nomes As New List(Of String)
 
     Public Sub New(menu As MenuStrip)
-        Me.menu = menu
+        Me.menuSistema = menu
         Text = "Permissão de Menus"
         ClientSize = New Size(420, 520)
         Controls.Add(clbMenus)
@@ -22,7 +22,7 @@ Public Class frmCadastroPermissaoMenu
 
     Protected Overrides Sub OnLoad(e As EventArgs)
         MyBase.OnLoad(e)
-        For Each item As ToolStripItem In menu.Items
+        For Each item As ToolStripItem In menuSistema.Items
             Listar(item, 0)
         Next
         Dim rs As New ADODB.Recordset

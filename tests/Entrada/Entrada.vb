@@ -1,0 +1,4 @@
+Module Entrada
+    Sub Main()
+    End Sub
+End Module
