@@ -20,6 +20,10 @@ start)
     mariadb-admin --no-defaults --socket="$sock" -uroot ping > /dev/null 2>&1 && break
     sleep 0.5
   done
+  if ! mariadb-admin --no-defaults --socket="$sock" -uroot ping > /dev/null 2>&1; then
+    tail -5 "$datadir/server.log" >&2
+    exit 1
+  fi
   if [ "${fresh:-0}" = 1 ]; then
     mariadb --no-defaults --socket="$sock" -uroot <<SQL
 CREATE USER IF NOT EXISTS 'ctb'@'127.0.0.1' IDENTIFIED BY 'ctb';
