@@ -401,7 +401,7 @@ Public Class frmPrincipal
     End Sub
 
     Private Sub SPEDToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles SPEDToolStripMenuItem.Click
-        Dim f As frmExportacaoSPEDContab = New frmExportacaoSPEDContab
+        Dim f As frmExportacaoSPEDContab = frmExportacaoSPEDContab
 
         f.Show(Me)
     End Sub

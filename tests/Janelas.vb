@@ -57,6 +57,18 @@ Public Class Janelas
         Return DirectCast(formularios.GetType().GetProperty(GetType(T).Name, todos).GetValue(formularios), T)
     End Function
 
+    ' Logs in with the seed user and picks the regional, as a person starts the program.
+    Public Function Entrar() As CTB.NET.frmPrincipal
+        Acoes("frmSelecionarRegional") = Sub(f) DirectCast(f, CTB.NET.frmSelecionarRegional).btSelecionar.PerformClick()
+        Dim login = Padrao(Of CTB.NET.frmLogin)()
+        login.Show()
+        login.txtLogin.Text = "admin"
+        login.txtSenha.Text = "admin"
+        login.btEntrar.PerformClick()
+        Processar()
+        Return Padrao(Of CTB.NET.frmPrincipal)()
+    End Function
+
     Public Sub Dispose() Implements IDisposable.Dispose
         relogio.Stop()
         relogio.Dispose()
