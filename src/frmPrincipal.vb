@@ -608,7 +608,7 @@ Public Class frmPrincipal
         f.p1FormOrigem = Me
         f.p2MetodoOrigem = ""
         f.p3Tabela = "`" & strBD_PlanoContas & "`.`plano_contas` `pc1` LEFT JOIN `ctb`.`plano_contas_antigo` `pc2` ON (`pc1`.`id_pc_antigo` = `pc2`.`id`)"
-        f.p4CriterioOpcional = "`pc1`.`id_empresa` = " & intIdEmpresa & " AND `pc2`.`id_empresa` = " & intIdEmpresa
+        f.p4CriterioOpcional = "`pc1`.`id_empresa` = " & intIdEmpresa & " AND (`pc2`.`id_empresa` = " & intIdEmpresa & " OR `pc2`.`id` IS NULL)"
         f.p5OrdemListagem = "`pc1`.`conta_impressao`"
         f.p6Colunas = New String(,) {{"Conta", "E"},
                                     {"Descrição da Conta", "E"},

@@ -11,7 +11,7 @@ Module modLocal
     Public senha_admin As String = "<ADMIN_PASSWORD>"
     Public senha_selteza As String = "selteza" & Now.Year & "*"
     Public nomeSistema As String = "CTB.NET"
-    Public strWebServicesPath As String = "http://updates.example/update/webservice/"
+    Public strWebServicesPath As String = System.Configuration.ConfigurationManager.AppSettings("strWebServicesPath")
     ''' <summary>
     ''' Identifica Ano/Mês de Trabalho
     ''' </summary>
@@ -115,9 +115,9 @@ Module modLocal
                                     Catch ex As Exception
 
                                     End Try
-                                    strVersaoBanco = versao_atual
-                                    SetConfig("sistema.versaoBancoDados", "String", CStr(versao_atual), "", "", 0, "", "")
                                 End If
+                                strVersaoBanco = versao_atual
+                                SetConfig("sistema.versaoBancoDados", "String", CStr(versao_atual), "", "", 0, "", "")
                                 blnPossuiSQL = False
                                 strSQL = ""
                             Else
@@ -973,9 +973,9 @@ Module modLocal
                                     Catch ex As Exception
 
                                     End Try
-                                    strVersaoBanco = versao_atual
-                                    SetConfigPrincipal("sistema.CTB." & strBD_PlanoContas & ".versaoBancoDados", versao_atual, "")
                                 End If
+                                strVersaoBanco = versao_atual
+                                SetConfigPrincipal("sistema.CTB." & strBD_PlanoContas & ".versaoBancoDados", versao_atual, "")
                                 blnPossuiSQL = False
                                 strSQL = ""
                             Else

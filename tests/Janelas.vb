@@ -58,12 +58,12 @@ Public Class Janelas
     End Function
 
     ' Logs in with the seed user and picks the regional, as a person starts the program.
-    Public Function Entrar() As CTB.NET.frmPrincipal
+    Public Function Entrar(Optional usuario As String = "admin", Optional senha As String = "admin") As CTB.NET.frmPrincipal
         Acoes("frmSelecionarRegional") = Sub(f) DirectCast(f, CTB.NET.frmSelecionarRegional).btSelecionar.PerformClick()
         Dim login = Padrao(Of CTB.NET.frmLogin)()
         login.Show()
-        login.txtLogin.Text = "admin"
-        login.txtSenha.Text = "admin"
+        login.txtLogin.Text = usuario
+        login.txtSenha.Text = senha
         login.btEntrar.PerformClick()
         Processar()
         Return Padrao(Of CTB.NET.frmPrincipal)()

@@ -18,11 +18,8 @@ Public Module modPrincipal
     Public bolVerificacaoInicial As Boolean
     Public threadAutoUpdate As Thread
 
-    Public ReadOnly Property strUrlAtualizacao As String
-        Get
-            Return (If(ConfigurationManager.AppSettings("urlAtualizacao"), "")).TrimEnd("/"c) & "/"
-        End Get
-    End Property
+    ' The update location, ending in "/".
+    Public strUrlAtualizacao As String = (If(ConfigurationManager.AppSettings("urlAtualizacao"), "")).TrimEnd("/"c) & "/"
 
     Public Sub IniciaVerificacao(pVerificar As String, tipo As TipoUpdate)
         If pVerificar <> "S" Then Return
