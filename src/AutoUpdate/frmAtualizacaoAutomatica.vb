@@ -2,20 +2,10 @@ Imports System.IO
 
 ' Fetches from the update location the files of its update.dat that differ from the program's.
 Public Class frmAtualizacaoAutomatica
-    Inherits Form
-
-    Private ReadOnly ProgressBar1 As New ProgressBar With {.Dock = DockStyle.Bottom}
-    Private ReadOnly Label1 As New Label With {.Dock = DockStyle.Top}
-    Private ReadOnly Label2 As New Label With {.Dock = DockStyle.Top}
+    Inherits frmDownload
 
     Public Sub New()
         Text = "Atualização Automática"
-        ClientSize = New Size(420, 90)
-        FormBorderStyle = FormBorderStyle.FixedDialog
-        StartPosition = FormStartPosition.CenterParent
-        Controls.Add(Label2)
-        Controls.Add(Label1)
-        Controls.Add(ProgressBar1)
     End Sub
 
     Public Sub ExecutarAtualizacao()

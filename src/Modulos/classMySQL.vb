@@ -33,9 +33,14 @@ Public Module classMySQL
     ' Runs a query into rs (a static copy of the rows). mostrarErro shows a failure to the user;
     ' gravarErro writes it to erros.log beside the program.
     Public Function Consultar(sql As String, ByRef rs As ADODB.Recordset, Optional mostrarErro As Boolean = False, Optional gravarErro As Boolean = False) As Boolean
+        Return Abrir(sql, sql, rs, mostrarErro, gravarErro)
+    End Function
+
+    ' fonte: the SQL text, or the command that carries it with its parameters.
+    Private Function Abrir(fonte As Object, sql As String, ByRef rs As ADODB.Recordset, mostrarErro As Boolean, gravarErro As Boolean) As Boolean
         If rs Is Nothing Then rs = New ADODB.Recordset
         Try
-            rs.Open(sql, dbConnection)
+            rs.Open(fonte, dbConnection)
             Return True
         Catch ex As Exception
             TratarErro(ex, sql, mostrarErro, gravarErro)
@@ -59,14 +64,7 @@ Public Module classMySQL
 
     ' Consultar for new SQL: the values go in as the parameters @p0, @p1 …
     Public Function ConsultarComParametros(sql As String, ByRef rs As ADODB.Recordset, ParamArray valores() As Object) As Boolean
-        If rs Is Nothing Then rs = New ADODB.Recordset
-        Try
-            rs.Open(Comando(sql, valores), dbConnection)
-            Return True
-        Catch ex As Exception
-            TratarErro(ex, sql, True, True)
-            Return False
-        End Try
+        Return Abrir(Comando(sql, valores), sql, rs, True, True)
     End Function
 
     ' Executar for new SQL: the values go in as the parameters @p0, @p1 …

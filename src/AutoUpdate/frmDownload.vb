@@ -1,4 +1,4 @@
-' Shows the progress of a download (AutoUpdate.DownloadFile drives its bar and labels).
+' Shows the progress of a download (DownloadFile drives its bar and labels).
 Public Class frmDownload
     Inherits Form
 
