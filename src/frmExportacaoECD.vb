@@ -115,6 +115,6 @@ Partial Public Class frmExportacaoECD
     Dim totArquivo0 As Integer
     Dim totArquivoI As Integer
     Dim totArquivoJ As Integer
-    Dim flgAtualizaCampos As Boolean
+    Dim flgAtualizaCampos As Boolean = True
 
 End Class

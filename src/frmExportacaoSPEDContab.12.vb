@@ -67,6 +67,7 @@ Partial Public Class frmExportacaoSPEDContab
         frmExportacaoECD.Show()
         frmExportacaoECD.Visible = True
         frmExportacaoECD.dtpAnoRef.Value = dtpAnoRef.Value
+        frmExportacaoECD.txtVersaoArquivo.Text = txtVersaoArquivo.Text
         If Trim(registro) <> "" Then frmExportacaoECD.cmbRegistro.SelectedItem = registro
     End Sub
 

@@ -11,7 +11,10 @@ Public Class Banco
     End Sub
 
     ' The program closes the connection when its main window closes; the next test reopens it.
+    ' The culture is the program's (set at its start).
     Public Sub Garantir()
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("pt-BR")
+        Threading.Thread.CurrentThread.CurrentUICulture = New Globalization.CultureInfo("pt-BR")
         If classMySQL.dbConnection.State <> 1 Then Assert.True(classMySQL.Conectar(), "no connection to the test database")
     End Sub
 
