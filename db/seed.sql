@@ -12,4 +12,5 @@ INSERT IGNORE INTO nss.config (chave, tipo, valor, descricao) VALUES
   ('ano_mes', 'String', '202601', 'Mês aberto (AAAAMM)'),
   ('plano_contas.unico', 'String', 'N', 'Plano de contas único para todas as empresas'),
   ('conta.Mascara', 'String', '0000.0.00.00.00.0.000', 'Máscara das contas'),
+  ('integracao.bd.ContabNSS', 'String', 'integracao', 'Banco de integração contábil (FCONT)'),
   ('conta.Mascara.Antigo', 'String', '0.0.0.0.0.00.0000', 'Máscara das contas do plano antigo');

@@ -348,7 +348,7 @@ Partial Public Class frmExportacaoSPEDContab
             pstr = pstr & " WHERE H.ID_HEADER = D.ID_HEADER "
             pstr = pstr & " AND LEFT(D.nr_conta, 1) = 6"
             pstr = pstr & " AND H.DATA_LCTO BETWEEN '" & Format(pdataini, "yyyy-MM-dd") & "' AND '" & Format(pdatafin, "yyyy-MM-dd") & "'"
-            pstr = pstr & " AND INSTR(D.desc_hp, 'ENCERRAMENTO DO EXERCÍCIO') = 0 and c.id_origem<>0"
+            pstr = pstr & " AND INSTR(D.desc_hp, 'ENCERRAMENTO DO EXERCÍCIO') = 0"
             Consultar(pstr, rstCTB, True, True)
             If rstCTB.RecordCount > 0 Then
                 pLucroPrejuizo = ValidarCampo(rstCTB.Fields("VALOR_TOTAL"))

@@ -10,6 +10,8 @@ Partial Public Class frmExportacaoSPEDContab
 #Region "Eventos"
 
     Private Sub frmExportacaoSPEDContab_Load(sender As Object, e As EventArgs) Handles Me.Load
+        ' The type is SPED unless FCONT is chosen.
+        cbTipoArquivo.Enabled = True
         cbTipoArquivo.SelectedItem = "SPED"
         cmbApuracao.SelectedIndex = 0
         dtpAnoRef.Value = Now.AddYears(-1)

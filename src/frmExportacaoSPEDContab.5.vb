@@ -38,7 +38,7 @@ Partial Public Class frmExportacaoSPEDContab
         lstrSQL = lstrSQL & " WHERE H.ID_HEADER = D.ID_HEADER"
         lstrSQL = lstrSQL & " AND A.conta = D.nr_conta"
         lstrSQL = lstrSQL & " AND H.DATA_LCTO BETWEEN '" & Format(dtpDataInicial.Value, "yyyy-MM-dd") & "' AND '" & Format(dtpDataFinal.Value, "yyyy-MM-dd") & "'"
-        lstrSQL = lstrSQL & " AND INSTR(D.desc_hp, 'ENCERRAMENTO DO EXERCÍCIO') = 0  and c.id_origem<>0"
+        lstrSQL = lstrSQL & " AND INSTR(D.desc_hp, 'ENCERRAMENTO DO EXERCÍCIO') = 0"
         ' One row per header and apuracao type, so a header whose lines span two types is exported
         ' once for each type.
         lstrSQL = lstrSQL & " GROUP BY H.ID_HEADER, A.tipo "
@@ -138,10 +138,10 @@ Partial Public Class frmExportacaoSPEDContab
         ' Otherwise each detail line is written as stored, with no partner line.
         If pValorOriginal <> pTotalContrapartida Or pValorOriginal <> pValorPorTipo Then lblnTemContrapartida = True
 
-        lstrSQL = "SELECT D.conta_formatada,"
+        lstrSQL = "SELECT D.nr_conta,"
 
         If lblnTemContrapartida Then
-            lstrSQL = lstrSQL & " SUM(if(D.deb_cred = 'C', D.valor, 0)) as totalCredito, SUM(if(c.partida = 'D', D.valor, 0))  as totalDebito,"
+            lstrSQL = lstrSQL & " SUM(if(D.tipo_lcto = 'C', D.valor, 0)) as totalCredito, SUM(if(D.tipo_lcto = 'D', D.valor, 0))  as totalDebito,"
         Else
             lstrSQL = lstrSQL & " D.VALOR,"
         End If

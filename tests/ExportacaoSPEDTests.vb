@@ -1,0 +1,177 @@
+Imports CTB.NET
+Imports IO = System.IO
+
+' The ECD (SPED) file, generated from the export form as the program joins it.
+<Collection("banco")>
+Public Class ExportacaoSPEDTests
+    Public Sub New(banco As Banco)
+        banco.Garantir()
+    End Sub
+
+    ' A chart with two analytic accounts (and all their parents), an entry in January of the year and
+    ' the monthly balances of the societário book.
+    Public Shared Sub CriarAnoDeLancamentos(ano As Integer)
+        classMySQL.Executar("DELETE FROM ctb.plano_contas")
+        For Each analitica In {"1111.1.01.01.01.1.001", "2411.1.01.01.01.1.001"}
+            Dim s = analitica.Split("."c)
+            Dim contas As New List(Of String)
+            For digitos = 1 To 4
+                contas.Add(s(0).Substring(0, digitos).PadRight(4, "0"c) & ".0.00.00.00.0.000")
+            Next
+            For grau = 2 To 7
+                contas.Add(String.Join(".", s.Select(Function(seg, i) If(i < grau, seg, New String("0"c, seg.Length)))))
+            Next
+            For Each conta In contas.Distinct()
+                Dim grau = CInt(getGrauConta(conta))
+                ExecutarComParametros("INSERT INTO ctb.plano_contas (conta, conta_impressao, descricao, grau, tipo, id_empresa, conta_receita_ecd, grupo_bp) " &
+                                      "VALUES (@p0, REPLACE(@p0, '.', ''), @p1, @p2, @p3, 1, @p4, @p5)",
+                                      conta, "CONTA " & conta, grau, If(grau = 7, "A", "S"), If(grau = 7, Left(conta, 1) & ".01", ""), If(grau = 7, Left(conta, 1), ""))
+            Next
+        Next
+        classMySQL.Executar("DELETE FROM diario_det") : classMySQL.Executar("DELETE FROM diario") : classMySQL.Executar("DELETE FROM bmp_s")
+        classMySQL.Executar("INSERT INTO diario (id, data, anomes, tipo) VALUES (1, '" & ano & "-01-10', " & ano & "01, 'R')")
+        classMySQL.Executar("INSERT INTO diario_det (id_diario, id_conta, conta_formatada, valor, deb_cred, descricao_historico_padrao) SELECT 1, id, conta, 1000, " &
+                            "IF(conta LIKE '1%', 'D', 'C'), 'INTEGRALIZAÇÃO DE CAPITAL' FROM ctb.plano_contas WHERE grau = 7 AND id_empresa = 1")
+        For mes = 1 To 12
+            classMySQL.Executar("INSERT INTO bmp_s (anomes, id_conta, conta_formatada, conta_impressao, descricao_conta, grau, tipo_conta, saldo_anterior, debito, credito, saldo_atual) " &
+                                "SELECT " & ano & mes.ToString("00") & ", id, conta, conta_impressao, descricao, 7, 'A', IF(" & mes & " = 1, 0, s.v), IF(" & mes & " = 1 AND s.v > 0, 1000, 0), " &
+                                "IF(" & mes & " = 1 AND s.v < 0, 1000, 0), s.v FROM ctb.plano_contas, (SELECT 1000 AS v) s WHERE grau = 7 AND conta LIKE '1%' AND id_empresa = 1 UNION ALL " &
+                                "SELECT " & ano & mes.ToString("00") & ", id, conta, conta_impressao, descricao, 7, 'A', IF(" & mes & " = 1, 0, -1000), 0, IF(" & mes & " = 1, 1000, 0), -1000 " &
+                                "FROM ctb.plano_contas WHERE grau = 7 AND conta LIKE '2%' AND id_empresa = 1")
+        Next
+        classMySQL.Executar("DELETE FROM ctb.plano_contas_referencial")
+        classMySQL.Executar("INSERT INTO ctb.plano_contas_referencial (id, descricao, somatorio, tipo, calculo, id_empresa) VALUES " &
+                            "('1', 'ATIVO', 'N', 'BP', '', 1), ('2', 'PASSIVO', 'N', 'BP', '', 1)")
+    End Sub
+
+    ' Fills and saves, in the register editor, the registers the file needs.
+    Private Shared Sub SalvarRegistros(ecd As frmExportacaoECD)
+        ecd.cmbRegistro.SelectedItem = "0000"
+        For Each combo In {ecd.cboIndSitPer_0000, ecd.cboIndNIRE_0000, ecd.cboIndFinEscrit_0000, ecd.cmbIndGrdPorte_0000, ecd.cmbIndTipoECD_0000,
+                           ecd.cboIdentMoedaFunc_0000, ecd.cboIND_ESC_CONS_0000, ecd.cboIND_CENTRALIZADA_0000, ecd.cboIND_MUDANC_PC_0000}
+            combo.SelectedIndex = 1
+        Next
+        ecd.btnSalvar.PerformClick()
+        For Each registro In {"0001", "0007", "I001", "I010"}
+            ecd.cmbRegistro.SelectedItem = registro
+            For Each combo In {ecd.cboIndMovimento_0001, ecd.cboCodInstResp_0007, ecd.cboIndMov_I001, ecd.cbpIndEscrit_I010}
+                If combo.Visible Then combo.SelectedIndex = 1
+            Next
+            ecd.btnSalvar.PerformClick()
+        Next
+        ecd.cmbRegistro.SelectedItem = "I030"
+        ecd.txtNumOrdem_I030.Text = "7"
+        ecd.cboNatLivro_I030.SelectedIndex = 1
+        ecd.btnSalvar.PerformClick()
+        ecd.cmbRegistro.SelectedItem = "J800"
+        ecd.cboTipoDoc_J800.SelectedIndex = 1
+        ecd.txtArqRTF_J800.Text = "notas.rtf"
+        ecd.btnSalvar.PerformClick()
+        ecd.cmbRegistro.SelectedItem = "J930"
+        ecd.txtNomeSignatario_J930.Text = "Maria Contadora"
+        ecd.txtCpfCnpj_J930.Text = "12345678909"
+        ecd.cboQualificacao_J930.SelectedIndex = 2
+        ecd.cboIndResponLegal_J930.SelectedIndex = 1
+        ecd.btnSalvar.PerformClick()
+        ecd.btnFechar.PerformClick()
+    End Sub
+
+    ' Generates the file of that type for the year from the program's start; its lines.
+    Private Shared Function Gerar(tipo As String, ano As Integer) As String()
+        classMySQL.Executar("DELETE FROM arquivos_ecd")
+        Dim pasta = IO.Path.Combine(IO.Path.GetTempPath(), "ctb_sped_" & Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(pasta)
+        Using janelas As New Janelas(pasta)
+            janelas.Entrar().SPEDToolStripMenuItem.PerformClick()
+            Janelas.Processar()
+            Dim sped = Janelas.Padrao(Of frmExportacaoSPEDContab)()
+            sped.cbTipoArquivo.SelectedItem = tipo
+            sped.dtpAnoRef.Value = New Date(ano, 6, 1)
+            sped.btAjuste.PerformClick()
+            SalvarRegistros(Janelas.Padrao(Of frmExportacaoECD)())
+            janelas.Mensagens.Clear()
+            sped.btProcessar.PerformClick()
+            Assert.StartsWith("Fim do processamento.", janelas.Mensagens.Last())
+            Janelas.Padrao(Of frmPrincipal)().Close()
+        End Using
+        Dim linhas = IO.File.ReadAllLines(IO.Directory.GetFiles(pasta).Single())
+        IO.Directory.Delete(pasta, True)
+        Return linhas
+    End Function
+
+    Private Shared Function RegistroDe(linha As String) As String
+        Return linha.Split("|"c)(1)
+    End Function
+
+    ' Each block's closing line, 9900, 9990 and 9999 count the lines the file holds.
+    Private Shared Sub ContadoresConferem(linhas As String())
+        Dim valor = Function(reg As String) linhas.Single(Function(l) RegistroDe(l) = reg).Split("|"c)(2)
+        Dim bloco = Function(letra As String) linhas.Count(Function(l) RegistroDe(l).StartsWith(letra)).ToString()
+        For Each fechamento In {"0990", "I990", "J990", "M990"}
+            If linhas.Any(Function(l) RegistroDe(l) = fechamento) Then Assert.Equal(bloco(fechamento.Substring(0, 1)), valor(fechamento))
+        Next
+        Assert.Equal(bloco("9"), valor("9990"))
+        Assert.Equal(linhas.Length.ToString(), valor("9999"))
+        Dim contagens = linhas.Where(Function(l) RegistroDe(l) = "9900").Select(Function(l) l.Split("|"c)).ToDictionary(Function(c) c(2), Function(c) c(3))
+        Assert.Equal(linhas.Select(AddressOf RegistroDe).Distinct().OrderBy(Function(r) r), contagens.Keys.OrderBy(Function(r) r))
+        For Each par In contagens
+            Assert.Equal(linhas.Count(Function(l) RegistroDe(l) = par.Key).ToString(), par.Value)
+        Next
+        Assert.DoesNotContain(linhas, Function(l) l.Contains("[QTDE_TOTAL_LINHA]"))
+    End Sub
+
+    <Fact>
+    Public Sub FileHasEveryBlockAndItsCountersMatchItsLines()
+        Dim ano = Now.Year - 1
+        CriarAnoDeLancamentos(ano)
+        Dim linhas = Gerar("SPED", ano)
+        For Each reg In {"0000", "0001", "0007", "0990", "I001", "I010", "I030", "I050", "I051", "I150", "I155", "I200", "I250", "I990",
+                         "J001", "J005", "J100", "J800", "J900", "J930", "J990", "9001", "9900", "9990", "9999"}
+            Assert.Contains(linhas, Function(l) RegistroDe(l) = reg)
+        Next
+        ContadoresConferem(linhas)
+        Assert.Equal(12, linhas.Count(Function(l) RegistroDe(l) = "I150"))
+        Assert.Contains("|I155|1111.1.01.01.01.1.001||0,00|D|1000,00|0,00|1000,00|D|", linhas)
+        Assert.Contains("|I200|1|1001" & ano & "|1000,00|N||", linhas)
+    End Sub
+
+    ' FCONT reads the balances and the entries from the integration database.
+    <Fact>
+    Public Sub FcontFileComesFromTheIntegrationDatabase()
+        Dim ano = Now.Year - 1
+        CriarAnoDeLancamentos(ano)
+        For Each tabela In {"ctb_diario_header", "ctb_diario_details", "ctb_apuracao", "ctb_plano_contas", "ctb_saldos_societario"}
+            classMySQL.Executar("DELETE FROM integracao." & tabela)
+        Next
+        classMySQL.Executar("INSERT INTO integracao.ctb_plano_contas VALUES ('113.01.4.1.08.00.017', 7, '1.01.01', '1.01.01')")
+        classMySQL.Executar("INSERT INTO integracao.ctb_saldos_societario VALUES ('" & ano & "-01-31', '113.01.4.1.08.00.017', 100, 50, 20, 130), " &
+                            "('" & ano & "-02-28', '113.01.4.1.08.00.017', 130, 10, 0, 140)")
+        classMySQL.Executar("INSERT INTO integracao.ctb_apuracao VALUES ('611.01.1.1.01.00.001', 'E')")
+        classMySQL.Executar("INSERT INTO integracao.ctb_diario_header VALUES (5, '" & ano & "-03-15', 'N')")
+        classMySQL.Executar("INSERT INTO integracao.ctb_diario_details (id_header, nr_conta, tipo_lcto, valor, desc_hp) VALUES " &
+                            "(5, '611.01.1.1.01.00.001', 'D', 300, 'DESPESA'), (5, '113.01.4.1.08.00.017', 'C', 300, 'DESPESA')")
+        Dim linhas = Gerar("FCONT", ano)
+        Assert.StartsWith("|0000|LALU|", linhas(0))
+        Assert.Contains("|I155|113.01.4.1.08.00.017||100,00|D|60,00|20,00|140,00|D|", linhas)
+        Assert.Contains(linhas, Function(l) l.StartsWith("|I200|5|1503" & ano & "|"))
+        Assert.Contains(linhas, Function(l) l.StartsWith("|I250|611.01.1.1.01.00.001||300,00|D|"))
+        Assert.Contains(linhas, Function(l) RegistroDe(l) = "M025")
+        ContadoresConferem(linhas)
+    End Sub
+
+    <Fact>
+    Public Sub MissingRequiredRegisterStopsTheGenerationWithItsMessage()
+        classMySQL.Executar("DELETE FROM arquivos_ecd")
+        Using janelas As New Janelas(IO.Path.GetTempPath())
+            janelas.Entrar().SPEDToolStripMenuItem.PerformClick()
+            Janelas.Processar()
+            Dim sped = Janelas.Padrao(Of frmExportacaoSPEDContab)()
+            sped.btProcessar.PerformClick()
+            Assert.Equal({"Registro 0000: Campo Ind. Situação Período é obrigatório."}, janelas.Mensagens)
+            Assert.False(sped.Visible)
+            Assert.True(Janelas.Padrao(Of frmExportacaoECD)().Visible)
+            Assert.Equal("0000", Janelas.Padrao(Of frmExportacaoECD)().cmbRegistro.SelectedItem)
+            Janelas.Padrao(Of frmPrincipal)().Close()
+        End Using
+    End Sub
+End Class
