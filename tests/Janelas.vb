@@ -69,7 +69,11 @@ Public Class Janelas
         Return Padrao(Of CTB.NET.frmPrincipal)()
     End Function
 
+    ' Closes what the test left open (hidden windows too), so the next test starts clean.
     Public Sub Dispose() Implements IDisposable.Dispose
+        For Each janela In Application.OpenForms.Cast(Of Form)().ToList()
+            janela.Close()
+        Next
         relogio.Stop()
         relogio.Dispose()
     End Sub
