@@ -11,6 +11,6 @@ INSERT IGNORE INTO nss.empresa (id, razao_social, cnpj, uf, inscricao_estadual, 
 INSERT IGNORE INTO nss.config (chave, tipo, valor, descricao) VALUES
   ('ano_mes', 'String', '202601', 'Mês aberto (AAAAMM)'),
   ('plano_contas.unico', 'String', 'N', 'Plano de contas único para todas as empresas'),
-  ('conta.Mascara', 'String', '0000.0.00.00.00.0.000', 'Máscara das contas'),
+  ('conta.Mascara', 'String', '0000,0,00,00,00,0,000', 'Máscara das contas ("," mostra o separador de milhar, "." em pt-BR)'),
   ('integracao.bd.ContabNSS', 'String', 'integracao', 'Banco de integração contábil (FCONT)'),
-  ('conta.Mascara.Antigo', 'String', '0.0.0.0.0.00.0000', 'Máscara das contas do plano antigo');
+  ('conta.Mascara.Antigo', 'String', '0,0,0,0,0,00,0000', 'Máscara das contas do plano antigo');

@@ -98,7 +98,7 @@ Partial Public Class frmBalancete_novo
 
         Dim meses = String.Concat(Enumerable.Range(1, 12).Select(Function(m) ", SUM(IF(MOD(b.anomes,100)=" & m & ", b.debito - b.credito, 0)) AS deb_cred" & m))
         Dim sql = "SELECT MIN(b.conta_formatada) AS conta_formatada, b.conta_impressao AS conta, b.grau, b.descricao_conta AS descricao, " &
-                  "SUM(IF(b.anomes = @p0, b.saldo_anterior, 0)) AS saldo_anterior" & meses & ", SUM(IF(b.anomes = @p1, b.saldo_atual, 0)) AS saldo_atual, " &
+                  "SUM(IF(b.anomes = @p0, b.saldo_anterior, 0)) AS saldo_anterior" & meses & ", SUM(IF(b.anomes = @p0, b.saldo_anterior, 0)) + SUM(b.debito - b.credito) AS saldo_atual, " &
                   "SUM(b.debito) AS debito, SUM(b.credito) AS credito " &
                   "FROM bmp_" & LCase(tipo) & " b WHERE b.anomes BETWEEN @p0 AND @p1" & FiltroGrau("b.") & FiltroConta("b.") &
                   " GROUP BY b.id_conta, b.conta_impressao, b.grau, b.descricao_conta" &

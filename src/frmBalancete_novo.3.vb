@@ -50,7 +50,7 @@ Partial Public Class frmBalancete_novo
                 ' The open month is recomputed as one batch. Setting autocommit back to 1 makes
                 ' MySQL commit the open transaction.
                 Executar("SET autocommit=0;")
-                ProcessarBalancete(tipo, Format(DataInicialAberto, "yyyyMM"), pgb, True)
+                ProcessarBalancete(tipo, Format(DataInicialAberto, "yyyyMM"), pgb, False)
                 Executar("SET autocommit=1;")
                 ' This tells the report, through pAcumuladoMesAberto, that the open month was
                 ' recomputed for this print.
@@ -265,8 +265,8 @@ Partial Public Class frmBalancete_novo
         Executar(sSQL)
 
         'inserir
-        sSQL = "insert into tmp_saldo_bmp (anomes,id_conta,conta_formatada,conta_impressao, descricao_conta,grau,saldo_anterior) ("
-        sSQL &= "select anomes,id_conta,conta_formatada,conta_impressao, descricao_conta,grau,saldo_anterior"
+        sSQL = "insert into tmp_saldo_bmp (anomes,id_conta,conta_formatada,conta_impressao, descricao_conta,grau,saldo_anterior,tipo) ("
+        sSQL &= "select anomes,id_conta,conta_formatada,conta_impressao, descricao_conta,grau,saldo_anterior,'" & tipo & "'"
 
         If tipo = "R" Then
             sSQL &= " from bmp_r "
@@ -276,6 +276,9 @@ Partial Public Class frmBalancete_novo
         End If
         If tipo = "F" Then
             sSQL = sSQL & " from bmp_f "
+        End If
+        If tipo = "2" Then
+            sSQL &= " from bmp_2 "
         End If
 
         sSQL &= " where anomes=" & Format(dtpAcumuladoInicial.Value, "yyyyMM")
@@ -294,6 +297,9 @@ Partial Public Class frmBalancete_novo
         End If
         If tipo = "F" Then
             sSQL &= " from bmp_f "
+        End If
+        If tipo = "2" Then
+            sSQL &= " from bmp_2 "
         End If
 
         If chkSemEncerramento.Checked Then
@@ -375,6 +381,9 @@ Partial Public Class frmBalancete_novo
         End If
         If tipo = "F" Then
             sSQL &= " from bmp_f "
+        End If
+        If tipo = "2" Then
+            sSQL &= " from bmp_2 "
         End If
 
         'pega o ultimo mês

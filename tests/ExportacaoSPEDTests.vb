@@ -8,36 +8,15 @@ Public Class ExportacaoSPEDTests
         banco.Garantir()
     End Sub
 
-    ' A chart with two analytic accounts (and all their parents), an entry in January of the year and
-    ' the monthly balances of the societário book.
+    ' A year of entries: the chart, an entry in January and the societário book's monthly balances.
     Public Shared Sub CriarAnoDeLancamentos(ano As Integer)
-        classMySQL.Executar("DELETE FROM ctb.plano_contas")
-        For Each analitica In {"1111.1.01.01.01.1.001", "2411.1.01.01.01.1.001"}
-            Dim s = analitica.Split("."c)
-            Dim contas As New List(Of String)
-            For digitos = 1 To 4
-                contas.Add(s(0).Substring(0, digitos).PadRight(4, "0"c) & ".0.00.00.00.0.000")
-            Next
-            For grau = 2 To 7
-                contas.Add(String.Join(".", s.Select(Function(seg, i) If(i < grau, seg, New String("0"c, seg.Length)))))
-            Next
-            For Each conta In contas.Distinct()
-                Dim grau = CInt(getGrauConta(conta))
-                ExecutarComParametros("INSERT INTO ctb.plano_contas (conta, conta_impressao, descricao, grau, tipo, id_empresa, conta_receita_ecd, grupo_bp) " &
-                                      "VALUES (@p0, REPLACE(@p0, '.', ''), @p1, @p2, @p3, 1, @p4, @p5)",
-                                      conta, "CONTA " & conta, grau, If(grau = 7, "A", "S"), If(grau = 7, Left(conta, 1) & ".01", ""), If(grau = 7, Left(conta, 1), ""))
-            Next
-        Next
-        classMySQL.Executar("DELETE FROM diario_det") : classMySQL.Executar("DELETE FROM diario") : classMySQL.Executar("DELETE FROM bmp_s")
-        classMySQL.Executar("INSERT INTO diario (id, data, anomes, tipo) VALUES (1, '" & ano & "-01-10', " & ano & "01, 'R')")
-        classMySQL.Executar("INSERT INTO diario_det (id_diario, id_conta, conta_formatada, valor, deb_cred, descricao_historico_padrao) SELECT 1, id, conta, 1000, " &
-                            "IF(conta LIKE '1%', 'D', 'C'), 'INTEGRALIZAÇÃO DE CAPITAL' FROM ctb.plano_contas WHERE grau = 7 AND id_empresa = 1")
+        CriarPlano()
+        Lancar(New Date(ano, 1, 10), 1000)
         For mes = 1 To 12
             classMySQL.Executar("INSERT INTO bmp_s (anomes, id_conta, conta_formatada, conta_impressao, descricao_conta, grau, tipo_conta, saldo_anterior, debito, credito, saldo_atual) " &
                                 "SELECT " & ano & mes.ToString("00") & ", id, conta, conta_impressao, descricao, 7, 'A', IF(" & mes & " = 1, 0, s.v), IF(" & mes & " = 1 AND s.v > 0, 1000, 0), " &
-                                "IF(" & mes & " = 1 AND s.v < 0, 1000, 0), s.v FROM ctb.plano_contas, (SELECT 1000 AS v) s WHERE grau = 7 AND conta LIKE '1%' AND id_empresa = 1 UNION ALL " &
-                                "SELECT " & ano & mes.ToString("00") & ", id, conta, conta_impressao, descricao, 7, 'A', IF(" & mes & " = 1, 0, -1000), 0, IF(" & mes & " = 1, 1000, 0), -1000 " &
-                                "FROM ctb.plano_contas WHERE grau = 7 AND conta LIKE '2%' AND id_empresa = 1")
+                                "IF(" & mes & " = 1 AND s.v < 0, 1000, 0), s.v FROM ctb.plano_contas, (SELECT IF(conta LIKE '1%', 1000, -1000) AS v, id AS i FROM ctb.plano_contas) s " &
+                                "WHERE grau = 7 AND s.i = id")
         Next
         classMySQL.Executar("DELETE FROM ctb.plano_contas_referencial")
         classMySQL.Executar("INSERT INTO ctb.plano_contas_referencial (id, descricao, somatorio, tipo, calculo, id_empresa) VALUES " &
@@ -132,7 +111,7 @@ Public Class ExportacaoSPEDTests
         ContadoresConferem(linhas)
         Assert.Equal(12, linhas.Count(Function(l) RegistroDe(l) = "I150"))
         Assert.Contains("|I155|1111.1.01.01.01.1.001||0,00|D|1000,00|0,00|1000,00|D|", linhas)
-        Assert.Contains("|I200|1|1001" & ano & "|1000,00|N||", linhas)
+        Assert.Contains(linhas, Function(l) l.StartsWith("|I200|") AndAlso l.EndsWith("|1001" & ano & "|1000,00|N||"))
     End Sub
 
     ' FCONT reads the balances and the entries from the integration database.

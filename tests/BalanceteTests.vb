@@ -1,0 +1,176 @@
+Imports CTB.NET
+Imports IO = System.IO
+Imports NPOI.SS.UserModel
+
+' The BMP trial balance (Relatórios › BMP), on a month of entries in the open month 01/2026.
+<Collection("banco")>
+Public Class BalanceteTests
+    Public Sub New(banco As Banco)
+        banco.Garantir()
+        classMySQL.Executar("UPDATE config SET valor = '202601' WHERE chave = 'ano_mes'")
+        CriarPlano()
+        Lancar(New Date(2026, 1, 10), 1000)
+        Lancar(New Date(2026, 1, 20), 250)
+    End Sub
+
+    Private Shared Function AbrirBalancete(janelas As Janelas) As frmBalancete_novo
+        janelas.Entrar().MenuRelatoriosBmp.PerformClick()
+        Janelas.Processar()
+        Return Janelas.Abertas(Of frmBalancete_novo)().Single()
+    End Function
+
+    ' The report the viewer was handed.
+    Private Shared Function Relatorio() As CrystalDecisions.CrystalReports.Engine.ReportDocument
+        Janelas.Processar()
+        Return Janelas.Abertas(Of Apoio.UI.frmRelatorio)().Last().cryRpt
+    End Function
+
+    Private Shared Function Linha(rpt As CrystalDecisions.CrystalReports.Engine.ReportDocument, conta As String) As DataRow
+        Return rpt.DataSource.Rows.Cast(Of DataRow)().Single(Function(r) CStr(r("conta_impressao")) = conta)
+    End Function
+
+    ' The first sheet's rows, as text (A.. columns).
+    Private Shared Function Planilha(pasta As String) As List(Of String())
+        Using arquivo = IO.File.OpenRead(IO.Directory.GetFiles(pasta, "*.xlsx").Single())
+            Dim folha = New NPOI.XSSF.UserModel.XSSFWorkbook(arquivo).GetSheetAt(0)
+            Return Enumerable.Range(0, folha.LastRowNum + 1).Select(
+                Function(i) If(folha.GetRow(i) Is Nothing, New String() {}, folha.GetRow(i).Cells.Select(Function(c) c.ToString()).ToArray())).ToList()
+        End Using
+    End Function
+
+    <Fact>
+    Public Sub MonthlyPrintHandsTheViewerTheMonthsRowsAndTotals()
+        Using janelas As New Janelas()
+            Dim bmp = AbrirBalancete(janelas)
+            bmp.btImprimir.PerformClick()
+            Dim rpt = Relatorio()
+            Assert.EndsWith("relBMP.rpt", rpt.FileName)
+            Assert.Equal(1250.0, CDbl(Linha(rpt, Caixa)("debito")))
+            Assert.Equal(-1250.0, CDbl(Linha(rpt, Capital)("saldo_atual")))
+            Assert.Equal(1250.0, CDbl(Linha(rpt, "1111.1")("debito")))
+            Assert.Equal(2, CInt(Linha(rpt, "1111.1")("grau")))
+            Assert.Equal(1250.0, CDbl(rpt.Parameters("pTTDebito")))
+            Assert.Equal(1250.0, CDbl(rpt.Parameters("pTTCredito")))
+            Assert.Equal(0, CInt(rpt.Parameters("pDiferenca")))
+            Assert.Empty(janelas.Mensagens)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub MonthlyExportWorkbookHoldsTheAccountsLevelsAndTotals()
+        Dim pasta = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "ctb_bmp_" & Guid.NewGuid().ToString("N"))).FullName
+        Using janelas As New Janelas(pasta)
+            AbrirBalancete(janelas).btExportar.PerformClick()
+            Assert.StartsWith("Arquivo ", janelas.Mensagens.Last())
+        End Using
+        Dim linhas = Planilha(pasta)
+        IO.Directory.Delete(pasta, True)
+        Assert.Equal("Cooperativa Exemplo Ltda", linhas(0)(0))
+        Assert.Equal({"CONTA CONTÁBIL", "GRAU", "NOME DA CONTA CONTÁBIL", "SALDO ANTERIOR", "DÉBITO", "CRÉDITO", "SALDO ATUAL"}, linhas(3))
+        Dim linhaCaixa = linhas.Single(Function(l) l.Length > 0 AndAlso l(0) = Caixa)
+        Assert.Equal({"7", "1250"}, {linhaCaixa(1), linhaCaixa(4)})
+        Assert.Contains(linhas, Function(l) l.Length > 1 AndAlso l(0) = "1111.1" AndAlso l(1) = "2")
+        Assert.Equal({"1250", "1250"}, linhas.Last().Where(Function(c) c <> "").ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub AccumulatedPrintProcessesTheOpenMonthAndSumsThePeriod()
+        Using janelas As New Janelas()
+            Dim bmp = AbrirBalancete(janelas)
+            bmp.chkAcumulado.Checked = True
+            Assert.True(bmp.dtpAcumuladoInicial.Enabled)
+            bmp.dtpAcumuladoInicial.Value = New Date(2026, 1, 1)
+            bmp.dtpAcumuladoFinal.Value = New Date(2026, 1, 1)
+            bmp.rbSocietario.Checked = True
+            bmp.btImprimir.PerformClick()
+            Dim rpt = Relatorio()
+            Assert.Equal(1250.0, CDbl(Linha(rpt, Caixa)("debito")))
+            Assert.Equal(1, rpt.DataSource.Rows.Cast(Of DataRow)().Count(Function(r) CStr(r("conta_impressao")) = Caixa))
+            Assert.Equal(1, CInt(rpt.Parameters("pAcumuladoMesAberto")))
+            Assert.Equal(0, CInt(Banco.Valor("SELECT COUNT(*) FROM bmp_s WHERE anomes = 202613")))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AnnualExportHasTheTwelveMonthsAndAnnualPrintTheirRows()
+        Dim pasta = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "ctb_bmp_" & Guid.NewGuid().ToString("N"))).FullName
+        Using janelas As New Janelas(pasta)
+            Dim bmp = AbrirBalancete(janelas)
+            bmp.chkAnual.Checked = True
+            bmp.dtpAnualInicio.Value = New Date(2026, 1, 1)
+            bmp.dtpAnualFinal.Value = New Date(2026, 12, 1)
+            bmp.btExportar.PerformClick()
+            bmp.btImprimir.PerformClick()
+            Dim rpt = Relatorio()
+            Assert.EndsWith("relBMPAnual.rpt", rpt.FileName)
+            Assert.Equal(1250.0, CDbl(rpt.DataSource.Rows.Cast(Of DataRow)().Single(Function(r) CStr(r("conta")) = Caixa)("deb_cred1")))
+        End Using
+        Dim linhas = Planilha(pasta)
+        IO.Directory.Delete(pasta, True)
+        Assert.Equal({"JANEIRO", "FEVEREIRO", "MARÇO", "ABRIL", "MAIO", "JUNHO", "JULHO", "AGOSTO", "SETEMBRO", "OUTUBRO", "NOVEMBRO", "DEZEMBRO"}, linhas(3).Skip(4).Take(12))
+        Dim linhaCaixa = linhas.Single(Function(l) l.Length > 0 AndAlso l(0) = Caixa)
+        Assert.Equal({"1250", "0", "1250"}, {linhaCaixa(4), linhaCaixa(5), linhaCaixa(16)})
+    End Sub
+
+    <Fact>
+    Public Sub XmlHoldsTheMonthsAccounts()
+        Dim pasta = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "ctb_bmp_" & Guid.NewGuid().ToString("N"))).FullName
+        Using janelas As New Janelas(pasta)
+            AbrirBalancete(janelas).btExportarXML.PerformClick()
+            Assert.StartsWith("Arquivo ", janelas.Mensagens.Last())
+            Assert.Equal(1L, CLng(Banco.Valor("SELECT @@autocommit")))
+        End Using
+        Dim xml = XDocument.Load(IO.Directory.GetFiles(pasta, "*.xml").Single())
+        IO.Directory.Delete(pasta, True)
+        Assert.Equal("01/2026", xml.Root.Attribute("competencia").Value)
+        Dim linhaCaixa = xml.Root.Elements("conta").Single(Function(c) c.Element("conta_impressao").Value = Caixa)
+        Assert.Equal("1250.00", linhaCaixa.Element("debito").Value)
+    End Sub
+
+    ' The account filter, by range and by a list filled through the account search.
+    <Fact>
+    Public Sub AccountRangeAndListNarrowThePrintedRows()
+        Using janelas As New Janelas()
+            Dim bmp = AbrirBalancete(janelas)
+            bmp.chkConta.CheckState = CheckState.Checked
+            Assert.True(bmp.grpConta.Enabled)
+            bmp.txtContaInicial.Text = "2000.0.00.00.00.0.000"
+            bmp.txtContaFinal.Text = "2999.9.99.99.99.9.999"
+            bmp.btImprimir.PerformClick()
+            Assert.Empty(janelas.Mensagens)
+            Dim rpt = Relatorio()
+            Assert.Contains(rpt.DataSource.Rows.Cast(Of DataRow)(), Function(r) CStr(r("conta_impressao")) = Capital)
+            Assert.All(rpt.DataSource.Rows.Cast(Of DataRow)(), Sub(r) Assert.StartsWith("2", CStr(r("conta_formatada"))))
+            Assert.Equal(0, CInt(rpt.Parameters("pDiferenca")))
+
+            bmp.rbLista.Checked = True
+            bmp.btPesqConta.PerformClick()
+            Janelas.Processar()
+            Dim pesquisa = Janelas.Abertas(Of Apoio.UI.frmPesquisaSimples)().Single()
+            pesquisa.Controls.Find("txtPesquisa", True)(0).Text = Caixa
+            pesquisa.GetType().GetMethod("Selecionar", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(pesquisa, Nothing)
+            Assert.Equal("CONTA " & Caixa, bmp.txtDescricao.Text)
+            bmp.btADDConta.PerformClick()
+            Assert.Equal(Caixa, bmp.lvConta.Items(0).SubItems(1).Text)
+            bmp.btImprimir.PerformClick()
+            rpt = Relatorio()
+            Assert.Equal({"1111", "1111.1", "1111.1.01", "1111.1.01.01", "1111.1.01.01.01", "1111.1.01.01.01.1", Caixa},
+                         rpt.DataSource.Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("conta_impressao"))).OrderBy(Function(c) c.Length))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub RegSocFisExportHasTheThreeBooksBalances()
+        Dim pasta = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "ctb_bmp_" & Guid.NewGuid().ToString("N"))).FullName
+        Using janelas As New Janelas(pasta)
+            Dim bmp = AbrirBalancete(janelas)
+            bmp.rbRegSocFis.Checked = True
+            Assert.False(bmp.btImprimir.Enabled)
+            bmp.btExportar.PerformClick()
+        End Using
+        Dim linhas = Planilha(pasta)
+        IO.Directory.Delete(pasta, True)
+        Assert.Equal({"SALDO REG", "SALDO SOC", "SALDO FIC"}, linhas(3).Skip(2))
+        Assert.Equal({"1250", "1250", "1250"}, linhas.Single(Function(l) l.Length > 0 AndAlso l(0) = Caixa).Skip(2))
+    End Sub
+End Class
