@@ -7,4 +7,4 @@ datadir="$(mktemp -d)"
 trap 'scripts/mariadb.sh stop "$datadir"; rm -rf "$datadir"' EXIT
 scripts/mariadb.sh start "$datadir" 3399
 export MONO_IOMAP=all
-xvfb-run -a dotnet test tests/CTBNET.Tests.vbproj
+timeout 1800 xvfb-run -a dotnet test tests/CTBNET.Tests.vbproj

@@ -10,20 +10,20 @@ Partial Public Class frmRelBalancete
     ''' <summary>
     ''' Disposal only happens when the form has an owner, which is also brought back to the front.
     ''' </summary>
-    Private Sub frmRelBalancete_FormClosed(sender As Object, e As FormClosedEventArgs)
+    Private Sub frmRelBalancete_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
         If Not Me.Owner Is Nothing Then
             Me.Owner.BringToFront()
             MyBase.Dispose()
         End If
     End Sub
-    Private Sub frmRelBalancete_KeyDown(sender As Object, e As KeyEventArgs)
+    Private Sub frmRelBalancete_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.Escape Then
             ' Keeps Escape from reaching the focused control after the form closes.
             e.SuppressKeyPress = True
             Me.Close()
         End If
     End Sub
-    Private Sub frmRelBalancete_Load(sender As Object, e As EventArgs)
+    Private Sub frmRelBalancete_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Me.dtpMesAno.Value = DataInicialAberto
 
         Dim sMascara As String = GetConfig("conta.Mascara", Nothing, "", "")
@@ -142,8 +142,8 @@ Partial Public Class frmRelBalancete
         Executar(sSQL, True, True, 0)
 
         'INSERE INFORMACOES EM SALDO BMP
-        sSQL = "insert into tmp_saldo_bmp (anomes,id_conta,conta_formatada,conta_impressao, descricao_conta,grau,saldo_anterior) ("
-        sSQL &= "select anomes,id_conta,conta_formatada,conta_impressao, descricao_conta,grau,saldo_anterior from bmp_r where anomes=" & Format(Me.dtpAcumuladoInicial.Value, "yyyyMM")
+        sSQL = "insert into tmp_saldo_bmp (anomes,id_conta,conta_formatada,conta_impressao, descricao_conta,grau,saldo_anterior,tipo) ("
+        sSQL &= "select anomes,id_conta,conta_formatada,conta_impressao, descricao_conta,grau,saldo_anterior,'" & sTipo & "' from bmp_r where anomes=" & Format(Me.dtpAcumuladoInicial.Value, "yyyyMM")
         sSQL &= ")"
         Executar(sSQL, True, True, 0)
 

@@ -51,8 +51,8 @@ Partial Public Class frmRelBalancete
         Executar(strConsulta, True, True, 0)
 
         'Copia o saldo anterior da pasta anterior para o acumulado
-        strConsulta = "insert into tmp_saldo_bmp (anomes,id_conta,conta_formatada,conta_impressao, descricao_conta,grau,saldo_anterior) ("
-        strConsulta = strConsulta & "select anomes,id_conta,conta_formatada,conta_impressao, descricao_conta,grau,saldo_anterior from bmp_r where anomes=" & Format(dtpAcumuladoInicial.Value, "yyyyMM")
+        strConsulta = "insert into tmp_saldo_bmp (anomes,id_conta,conta_formatada,conta_impressao, descricao_conta,grau,saldo_anterior,tipo) ("
+        strConsulta = strConsulta & "select anomes,id_conta,conta_formatada,conta_impressao, descricao_conta,grau,saldo_anterior,'" & strTipo & "' from bmp_r where anomes=" & Format(dtpAcumuladoInicial.Value, "yyyyMM")
         strConsulta = strConsulta & ")"
         ' Only the first month of the range is copied, so its saldo_anterior becomes the opening
         ' balance of the whole period.

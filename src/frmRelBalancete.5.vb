@@ -98,7 +98,7 @@ Partial Public Class frmRelBalancete
                 Else
                     'Filtro por listview de contas
                     If lvConta.Items.Count > 0 Then
-                        strSQLFiltros = strSQLFiltros & " AND `r.conta_impressao` IN ("
+                        strSQLFiltros = strSQLFiltros & " AND `conta_impressao` IN ("
                         For Each item As ListViewItem In lvConta.Items
                             'Captura o grau da conta
                             'destaca as contas superiores

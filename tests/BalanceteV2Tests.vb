@@ -1,0 +1,119 @@
+Imports CTB.NET
+Imports IO = System.IO
+
+' Balancete v2 (<MANUTENÇÃO> › Balancete v2...), on a month of entries in the open month 01/2026.
+<Collection("banco")>
+Public Class BalanceteV2Tests
+    Public Sub New(banco As Banco)
+        banco.Garantir()
+        classMySQL.Executar("UPDATE config SET valor = '202601' WHERE chave = 'ano_mes'")
+        CriarPlano()
+        Lancar(New Date(2026, 1, 10), 1000)
+        Lancar(New Date(2026, 1, 20), 250)
+    End Sub
+
+    Private Shared Function Abrir(janelas As Janelas) As frmRelBalancete
+        janelas.Entrar().BalanceteV2ToolStripMenuItem.PerformClick()
+        Janelas.Processar()
+        Return Janelas.Abertas(Of frmRelBalancete)().Single()
+    End Function
+
+    Private Shared Function Relatorio() As CrystalDecisions.CrystalReports.Engine.ReportDocument
+        Janelas.Processar()
+        Return Janelas.Abertas(Of Apoio.UI.frmRelatorio)().Last().cryRpt
+    End Function
+
+    Private Shared Function Valor(tabela As DataTable, conta As String, coluna As String) As Double
+        Return CDbl(tabela.Rows.Cast(Of DataRow)().Single(Function(r) CStr(r("conta_impressao")) = conta)(coluna))
+    End Function
+
+    Private Shared Function Planilha(pasta As String) As List(Of String())
+        Using arquivo = IO.File.OpenRead(IO.Directory.GetFiles(pasta, "*.xlsx").Single())
+            Dim folha = New NPOI.XSSF.UserModel.XSSFWorkbook(arquivo).GetSheetAt(0)
+            Return Enumerable.Range(0, folha.LastRowNum + 1).Select(
+                Function(i) If(folha.GetRow(i) Is Nothing, New String() {}, folha.GetRow(i).Cells.Select(Function(c) c.ToString()).ToArray())).ToList()
+        End Using
+    End Function
+
+    <Fact>
+    Public Sub ProcessarFillsSaldoBmpForTheMonthFromTheEntries()
+        Using janelas As New Janelas()
+            Dim rb = Abrir(janelas)
+            Assert.Equal(New Date(2026, 1, 1), rb.dtpMesAno.Value.Date)
+            rb.btProcessar.PerformClick()
+            Assert.Equal({"Processamento concluído."}, janelas.Mensagens)
+            Assert.Equal(1250.0, CDbl(Banco.Valor("SELECT debito FROM saldo_bmp WHERE anomes = 202601 AND tipo = 'R' AND conta_impressao = '" & Caixa & "'")))
+            Assert.Equal(1250.0, CDbl(Banco.Valor("SELECT credito FROM saldo_bmp WHERE anomes = 202601 AND tipo = 'R' AND conta_impressao = '" & Capital & "'")))
+            Assert.Equal(1250.0, CDbl(Banco.Valor("SELECT saldo_atual FROM saldo_bmp WHERE anomes = 202601 AND tipo = 'R' AND conta_impressao = '1111.1'")))
+            Assert.Equal(1250.0, CDbl(Banco.Valor("SELECT saldo_atual FROM saldo_bmp WHERE anomes = 202601 AND tipo = 'R' AND conta_impressao = '1'")))
+            Assert.Equal(1250.0, CDbl(Banco.Valor("SELECT debito FROM saldo WHERE anomes = 202601 AND tipo = 'R' AND conta_formatada = '" & Caixa & "'")))
+        End Using
+    End Sub
+
+    ' Normal, Normal accumulated and Saldos, printed and exported.
+    <Fact>
+    Public Sub EachModelPrintsAndExportsItsRowsAndTotals()
+        Dim pasta = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "ctb_rb_" & Guid.NewGuid().ToString("N"))).FullName
+        Using janelas As New Janelas(pasta)
+            Dim rb = Abrir(janelas)
+            rb.btProcessar.PerformClick()
+            ' The accumulated model reads the BMP tables (bmp_r), which the BMP form processes.
+            ProcessarBalancete("R", 202601, rb.pgb, False)
+
+            rb.btImprimir.PerformClick()
+            Dim rpt = Relatorio()
+            Assert.EndsWith("relBMP.rpt", rpt.FileName)
+            Assert.Equal(1250.0, Valor(rpt.DataSource, Caixa, "debito"))
+            Assert.Equal({1250.0, 1250.0, 0.0}, {CDbl(rpt.Parameters("pTTDebito")), CDbl(rpt.Parameters("pTTCredito")), CDbl(rpt.Parameters("pDiferenca"))})
+            rb.btExportar.PerformClick()
+            Dim linhas = Planilha(pasta)
+            Assert.Equal({"1250", "1250"}, {linhas.Single(Function(l) l.Length > 0 AndAlso l(0) = Caixa)(3), linhas.Last().Last()})
+            IO.File.Delete(IO.Directory.GetFiles(pasta).Single())
+
+            rb.chkAcumulado.Checked = True
+            rb.btImprimir.PerformClick()
+            rpt = Relatorio()
+            Assert.Equal(1250.0, Valor(rpt.DataSource, Caixa, "debito"))
+            Assert.Equal(1, rpt.DataSource.Rows.Cast(Of DataRow)().Count(Function(r) CStr(r("conta_impressao")) = Caixa))
+            rb.btExportar.PerformClick()
+            Assert.Equal("1250", Planilha(pasta).Single(Function(l) l.Length > 0 AndAlso l(0) = Caixa)(3))
+            IO.File.Delete(IO.Directory.GetFiles(pasta).Single())
+            rb.chkAcumulado.Checked = False
+
+            rb.cmbModelo.SelectedIndex = 1
+            rb.btImprimir.PerformClick()
+            rpt = Relatorio()
+            Assert.EndsWith("relBMPSaldo.rpt", rpt.FileName)
+            Assert.Equal(1250.0, Valor(rpt.DataSource, Caixa, "saldo_reg"))
+            rb.btExportar.PerformClick()
+            Assert.Equal("1250", Planilha(pasta).Single(Function(l) l.Length > 0 AndAlso l(0) = Caixa)(2))
+        End Using
+        IO.Directory.Delete(pasta, True)
+    End Sub
+
+    ' The account filter by range and by a list filled through the account search.
+    <Fact>
+    Public Sub AccountRangeAndListNarrowThePrint()
+        Using janelas As New Janelas()
+            Dim rb = Abrir(janelas)
+            rb.btProcessar.PerformClick()
+            rb.chkConta.CheckState = CheckState.Checked
+            rb.txtContaInicial.Text = "2000.0.00.00.00.0.000"
+            rb.txtContaFinal.Text = "2999.9.99.99.99.9.999"
+            rb.btImprimir.PerformClick()
+            Assert.All(Relatorio().DataSource.Rows.Cast(Of DataRow)(), Sub(r) Assert.StartsWith("2", CStr(r("conta_formatada"))))
+
+            rb.rbLista.Checked = True
+            rb.btPesqConta.PerformClick()
+            Janelas.Processar()
+            Dim pesquisa = Janelas.Abertas(Of Apoio.UI.frmPesquisaSimples)().Single()
+            pesquisa.Controls.Find("txtPesquisa", True)(0).Text = Caixa
+            pesquisa.GetType().GetMethod("Selecionar", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(pesquisa, Nothing)
+            rb.btADDConta.PerformClick()
+            rb.btImprimir.PerformClick()
+            Dim contas = Relatorio().DataSource.Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("conta_impressao"))).ToList()
+            Assert.Contains(Caixa, contas)
+            Assert.All(contas, Sub(c) Assert.StartsWith("1111", c))
+        End Using
+    End Sub
+End Class
