@@ -11,7 +11,7 @@ Public Class ClassMySQLTests
         Assert.Equal(3, rs.RecordCount)
         Dim lidos As New List(Of String)
         While Not rs.EOF
-            lidos.Add(rs.Fields("n").Value & "=" & If(IsDBNull(rs("t").Value), "null", rs!t.ToString()))
+            lidos.Add(rs.Fields("n").Value & "=" & If(IsDBNull(rs!t), "null", rs("t").Value))
             rs.MoveNext()
         End While
         Assert.Equal({"1=a", "2=b", "3=null"}, lidos)

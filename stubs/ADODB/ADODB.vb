@@ -51,10 +51,12 @@ Public Class Recordset
     Public ReadOnly Property Fields As New Fields(Me)
     Public ReadOnly Property State As Integer
 
-    ' rs("name") and rs!name give the Field, as ADO does; its value follows the current row.
+    ' rs("name") and rs!name give the Field of the current row (rs("name").Value); a NULL gives
+    ' DBNull itself, so IsDBNull(rs!name) tells it as with ADO's default value.
     Default Public ReadOnly Property Item(Index As Object) As Object
         Get
-            Return Fields(Index)
+            Dim campo = Fields(Index)
+            Return If(IsDBNull(campo.Value), DBNull.Value, campo)
         End Get
     End Property
 
@@ -171,16 +173,24 @@ Public Class Fields
     End Function
 End Class
 
-' A column of the current row. It converts like its value, so `x = rs!col` works as with ADO.
+' A column of the row that was current when the field was taken (its value stays with it, so a
+' field kept in a grid cell still shows its row). It converts like its value, so `x = rs!col`
+' works as with ADO.
 Public Class Field
     Implements IConvertible
 
     Private ReadOnly rs As Recordset
     Private ReadOnly coluna As Integer
+    Private ReadOnly valor As Object
+    Private ReadOnly temValor As Boolean
 
     Friend Sub New(rs As Recordset, coluna As Integer)
         Me.rs = rs
         Me.coluna = coluna
+        If Not rs.EOF AndAlso Not rs.BOF Then
+            valor = rs.ValorAtual(coluna)
+            temValor = True
+        End If
     End Sub
 
     Public ReadOnly Property Name As String
@@ -191,7 +201,7 @@ Public Class Field
 
     Public ReadOnly Property Value As Object
         Get
-            Return rs.ValorAtual(coluna)
+            Return If(temValor, valor, rs.ValorAtual(coluna))
         End Get
     End Property
 
