@@ -13,4 +13,7 @@ INSERT IGNORE INTO nss.config (chave, tipo, valor, descricao) VALUES
   ('plano_contas.unico', 'String', 'N', 'Plano de contas único para todas as empresas'),
   ('conta.Mascara', 'String', '0000,0,00,00,00,0,000', 'Máscara das contas ("," mostra o separador de milhar, "." em pt-BR)'),
   ('integracao.bd.ContabNSS', 'String', 'integracao', 'Banco de integração contábil (FCONT)'),
+  ('integracao.bd.almox', 'String', 'almox', 'Banco do sistema Almox'),
+  ('integracao.bd.imob', 'String', 'imob', 'Banco do sistema Imob'),
+  ('integracao.bd.vida', 'String', 'vida', 'Banco do sistema Vida'),
   ('conta.Mascara.Antigo', 'String', '0,0,0,0,0,00,0000', 'Máscara das contas do plano antigo');

@@ -18,7 +18,11 @@ Public Class frmRelSaldo
 
     End Sub
 
-    Private Sub Processar()
+    Private Sub btExportar_Click(sender As Object, e As EventArgs) Handles btExportar.Click
+        Processar(True)
+    End Sub
+
+    Private Sub Processar(Optional exportar As Boolean = False)
         Dim strSQL As String = ""
         Dim rdoTemp As New ADODB.Recordset
         Dim dtFim As DateTime
@@ -37,6 +41,6 @@ Public Class frmRelSaldo
 
         End If
 
-
+        If exportar Then ExportarSaldos(SaldosDaCompetencia(Bd_almox)) Else ImprimirSaldos(SaldosDaCompetencia(Bd_almox))
     End Sub
 End Class

@@ -147,7 +147,7 @@ Module modLocal
     Public Sub CarregarSetor(ByRef cmb As System.Windows.Forms.ComboBox)
         Dim sql As String
         Dim rs As New ADODB.Recordset
-        Dim bdIntegracao As String = GetConfig("bd.integracao.almox", Nothing, "", "")
+        Dim bdIntegracao As String = GetConfig("integracao.bd.almox", Nothing, "", "")
         cmb.Items.Clear()
         If bdIntegracao.Length > 0 Then
             sql = "select * from " & bdIntegracao & ".setor"

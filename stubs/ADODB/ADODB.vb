@@ -3,6 +3,7 @@
 ' Connection holds a MySqlConnection, and a Recordset is a client-side static copy of a query's
 ' result, so RecordCount, EOF/BOF and the Move* methods work as with ADO's static cursor.
 Imports System.Data
+Imports Microsoft.VisualBasic.CompilerServices
 Imports MySqlConnector
 
 Public Enum ObjectStateEnum
@@ -208,6 +209,114 @@ Public Class Field
     Public Overrides Function ToString() As String
         Return Convert.ToString(Value)
     End Function
+
+    ' Arithmetic and comparisons work on the value, as `rs!valor * -1` or `rs!tipo = "D"` expect.
+    Private Shared Function V(x As Object) As Object
+        Return If(TypeOf x Is Field, DirectCast(x, Field).Value, x)
+    End Function
+
+    Public Shared Operator +(a As Field, b As Object) As Object
+        Return Operators.AddObject(V(a), V(b))
+    End Operator
+    Public Shared Operator +(a As Object, b As Field) As Object
+        Return Operators.AddObject(V(a), V(b))
+    End Operator
+    Public Shared Operator +(a As Field, b As Field) As Object
+        Return Operators.AddObject(V(a), V(b))
+    End Operator
+    Public Shared Operator -(a As Field, b As Object) As Object
+        Return Operators.SubtractObject(V(a), V(b))
+    End Operator
+    Public Shared Operator -(a As Object, b As Field) As Object
+        Return Operators.SubtractObject(V(a), V(b))
+    End Operator
+    Public Shared Operator -(a As Field, b As Field) As Object
+        Return Operators.SubtractObject(V(a), V(b))
+    End Operator
+    Public Shared Operator *(a As Field, b As Object) As Object
+        Return Operators.MultiplyObject(V(a), V(b))
+    End Operator
+    Public Shared Operator *(a As Object, b As Field) As Object
+        Return Operators.MultiplyObject(V(a), V(b))
+    End Operator
+    Public Shared Operator *(a As Field, b As Field) As Object
+        Return Operators.MultiplyObject(V(a), V(b))
+    End Operator
+    Public Shared Operator /(a As Field, b As Object) As Object
+        Return Operators.DivideObject(V(a), V(b))
+    End Operator
+    Public Shared Operator /(a As Object, b As Field) As Object
+        Return Operators.DivideObject(V(a), V(b))
+    End Operator
+    Public Shared Operator /(a As Field, b As Field) As Object
+        Return Operators.DivideObject(V(a), V(b))
+    End Operator
+    Public Shared Operator &(a As Field, b As Object) As Object
+        Return Operators.ConcatenateObject(V(a), V(b))
+    End Operator
+    Public Shared Operator &(a As Object, b As Field) As Object
+        Return Operators.ConcatenateObject(V(a), V(b))
+    End Operator
+    Public Shared Operator &(a As Field, b As Field) As Object
+        Return Operators.ConcatenateObject(V(a), V(b))
+    End Operator
+    Public Shared Operator =(a As Field, b As Object) As Object
+        Return Operators.CompareObjectEqual(V(a), V(b), False)
+    End Operator
+    Public Shared Operator =(a As Object, b As Field) As Object
+        Return Operators.CompareObjectEqual(V(a), V(b), False)
+    End Operator
+    Public Shared Operator =(a As Field, b As Field) As Object
+        Return Operators.CompareObjectEqual(V(a), V(b), False)
+    End Operator
+    Public Shared Operator <>(a As Field, b As Object) As Object
+        Return Operators.CompareObjectNotEqual(V(a), V(b), False)
+    End Operator
+    Public Shared Operator <>(a As Object, b As Field) As Object
+        Return Operators.CompareObjectNotEqual(V(a), V(b), False)
+    End Operator
+    Public Shared Operator <>(a As Field, b As Field) As Object
+        Return Operators.CompareObjectNotEqual(V(a), V(b), False)
+    End Operator
+    Public Shared Operator <(a As Field, b As Object) As Object
+        Return Operators.CompareObjectLess(V(a), V(b), False)
+    End Operator
+    Public Shared Operator <(a As Object, b As Field) As Object
+        Return Operators.CompareObjectLess(V(a), V(b), False)
+    End Operator
+    Public Shared Operator <(a As Field, b As Field) As Object
+        Return Operators.CompareObjectLess(V(a), V(b), False)
+    End Operator
+    Public Shared Operator >(a As Field, b As Object) As Object
+        Return Operators.CompareObjectGreater(V(a), V(b), False)
+    End Operator
+    Public Shared Operator >(a As Object, b As Field) As Object
+        Return Operators.CompareObjectGreater(V(a), V(b), False)
+    End Operator
+    Public Shared Operator >(a As Field, b As Field) As Object
+        Return Operators.CompareObjectGreater(V(a), V(b), False)
+    End Operator
+    Public Shared Operator <=(a As Field, b As Object) As Object
+        Return Operators.CompareObjectLessEqual(V(a), V(b), False)
+    End Operator
+    Public Shared Operator <=(a As Object, b As Field) As Object
+        Return Operators.CompareObjectLessEqual(V(a), V(b), False)
+    End Operator
+    Public Shared Operator <=(a As Field, b As Field) As Object
+        Return Operators.CompareObjectLessEqual(V(a), V(b), False)
+    End Operator
+    Public Shared Operator >=(a As Field, b As Object) As Object
+        Return Operators.CompareObjectGreaterEqual(V(a), V(b), False)
+    End Operator
+    Public Shared Operator >=(a As Object, b As Field) As Object
+        Return Operators.CompareObjectGreaterEqual(V(a), V(b), False)
+    End Operator
+    Public Shared Operator >=(a As Field, b As Field) As Object
+        Return Operators.CompareObjectGreaterEqual(V(a), V(b), False)
+    End Operator
+    Public Shared Operator -(a As Field) As Object
+        Return Operators.NegateObject(a.Value)
+    End Operator
 
     Public Function GetTypeCode() As TypeCode Implements IConvertible.GetTypeCode
         Return Convert.GetTypeCode(Value)
