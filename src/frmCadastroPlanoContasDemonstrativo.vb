@@ -211,7 +211,6 @@ Public Class frmCadastroPlanoContasDemonstrativo
             End If
 
             ContasSelecionadas = ""
-            Me.cmbSomatorio.SelectedItem = ""
 
             For Each item As ListViewItem In lvListaPlanoContasReferencial.Items
                 If item.Checked Then

@@ -1,0 +1,179 @@
+Imports CTB.NET
+Imports IO = System.IO
+
+' Plano de Códigos Demonstrativos, Transferência para Atividade (set-up and report) and Importação
+' Tabela Excel.
+<Collection("banco")>
+Public Class CadastrosTests
+    Public Sub New(banco As Banco)
+        banco.Garantir()
+        classMySQL.Executar("UPDATE config SET valor = '202601' WHERE chave = 'ano_mes'")
+    End Sub
+
+    Private Shared Sub Pesquisar(filtro As String)
+        Janelas.Processar()
+        Dim pesquisa = Janelas.Abertas(Of Apoio.UI.frmPesquisaSimples)().Last()
+        pesquisa.Controls.Find("txtPesquisa", True)(0).Text = filtro
+        pesquisa.GetType().GetMethod("Selecionar", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(pesquisa, Nothing)
+    End Sub
+
+    <Fact>
+    Public Sub DemonstrativoSavesLoadsCalculatesExportsAndDeletes()
+        classMySQL.Executar("DELETE FROM ctb.plano_contas_referencial")
+        Dim pasta = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "ctb_dem_" & Guid.NewGuid().ToString("N"))).FullName
+        Using janelas As New Janelas(pasta)
+            janelas.Entrar().PlanoDeCódigosDemonstrativosToolStripMenuItem.PerformClick()
+            Janelas.Processar()
+            Dim dem = Janelas.Abertas(Of frmCadastroPlanoContasDemonstrativo)().Single()
+            dem.btSalvar.PerformClick()
+            Assert.Equal({"A conta é obrigatória."}, janelas.Mensagens)
+            For Each linha In {({"1", "S", "ATIVO"}), ({"1.01", "N", "CAIXA"}), ({"1.02", "N", "BANCOS"})}
+                dem.btNovo.PerformClick()
+                dem.txtCodigoString.Text = linha(0)
+                dem.cmbSomatorio.SelectedItem = linha(1)
+                dem.txtDescricao.Text = linha(2)
+                dem.btSalvar.PerformClick()
+            Next
+            Assert.Equal(3L, CLng(Banco.Valor("SELECT COUNT(*) FROM ctb.plano_contas_referencial WHERE tipo = 'BP' AND id_empresa = 1")))
+
+            ' The total line: the codes ticked under "1" make its calculation.
+            dem.rdoDRE.Checked = True
+            dem.rdoBP.Checked = True
+            dem.cboContasCalculo.SelectedIndex = 1
+            Assert.Equal({"1.01", "1.02"}, dem.lvListaPlanoContasReferencial.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text))
+            dem.chkSelecionaTudo.Checked = True
+            dem.btnCalcular.PerformClick()
+            Assert.Equal("1.01,1.02", dem.txtCalculo.Text)
+            janelas.Mensagens.Clear()
+            dem.btSalvar.PerformClick()
+            Assert.Equal({"Registro(s) gravado(s) com sucesso."}, janelas.Mensagens)
+            Assert.Equal("1.01,1.02", Banco.Valor("SELECT calculo FROM ctb.plano_contas_referencial WHERE id = '1'"))
+
+            dem.btNovo.PerformClick()
+            dem.btLocalizar.PerformClick()
+            Pesquisar("BANCOS")
+            Assert.Equal({"1.02", "BANCOS"}, {dem.txtCodigoString.Text, dem.txtDescricao.Text})
+
+            janelas.Mensagens.Clear()
+            dem.btExportar.PerformClick()
+            Assert.StartsWith("Arquivo ", janelas.Mensagens.Last())
+            Using arquivo = IO.File.OpenRead(IO.Directory.GetFiles(pasta, "*.xlsx").Single())
+                Dim folha = New NPOI.XSSF.UserModel.XSSFWorkbook(arquivo).GetSheetAt(0)
+                Assert.Equal({"1", "1.01", "1.02"}, Enumerable.Range(5, 3).Select(Function(i) folha.GetRow(i).GetCell(0).StringCellValue))
+                Assert.Equal("1.01,1.02", folha.GetRow(5).GetCell(4).StringCellValue)
+            End Using
+
+            dem.btExcluir.PerformClick()
+            Assert.Equal("Registro excluído com sucesso.", janelas.Mensagens.Last())
+            Assert.Equal(0L, CLng(Banco.Valor("SELECT COUNT(*) FROM ctb.plano_contas_referencial WHERE id = '1.02'")))
+        End Using
+        IO.Directory.Delete(pasta, True)
+    End Sub
+
+    ' The set-up of a transfer: sum account, posting account, debit and credit accounts.
+    <Fact>
+    Public Sub TransferSetupIsRefusedEmptySavedLoadedAndDeleted()
+        classMySQL.Executar("DELETE FROM ctb.plano_contas")
+        classMySQL.Executar("DELETE FROM ctb.transferencia_atividade")
+        classMySQL.Executar("DELETE FROM ctb.transferencia_atv_soma")
+        For Each c In {({"6105.1.00.00.00.0.000", "6105.1", "2", "GERAÇÃO"}), ({"6105.1.05.00.00.0.000", "6105.1.05", "3", "PESSOAL GERAÇÃO"}),
+                       ({"6105.1.05.01.01.1.001", "6105.1.05.01.01.1.001", "7", "SALÁRIOS"}), ({"6105.4.05.01.01.1.001", "6105.4.05.01.01.1.001", "7", "TRANSFERÊNCIA"})}
+            ExecutarComParametros("INSERT INTO ctb.plano_contas (conta, conta_impressao, grau, descricao, tipo, id_empresa) VALUES (@p0, @p1, @p2, @p3, 'S', 1)", c(0), c(1), CInt(c(2)), c(3))
+        Next
+        classMySQL.Executar("UPDATE ctb.plano_contas SET id_pc_antigo = id")
+        Dim id = Function(conta As String) CStr(Banco.Valor("SELECT id FROM ctb.plano_contas WHERE conta = '" & conta & "'"))
+        Using janelas As New Janelas()
+            janelas.Entrar().TransfParaAtividadeToolStripMenuItem.PerformClick()
+            Janelas.Processar()
+            Dim transf = Janelas.Abertas(Of frmCadastroTransfAtividade)().Single()
+            transf.btSalvar.PerformClick()
+            Assert.StartsWith("Os seguintes campos estão com valores inválidos:", janelas.Mensagens.Single())
+            Assert.Equal(0L, CLng(Banco.Valor("SELECT COUNT(*) FROM ctb.transferencia_atv_soma")))
+
+            transf.btPesqContaSoma.PerformClick()
+            Pesquisar("GERAÇÃO")
+            Assert.Equal("6105.1", transf.txtContaAdmImpressao.Text)
+            transf.Button6.PerformClick()
+            Pesquisar("PESSOAL")
+            transf.txtIdContaDebito.Text = id("6105.1.05.01.01.1.001")
+            transf.txtIdContaDebito.Focus()
+            transf.txtHistorico.Focus()
+            Janelas.Processar()
+            Assert.Equal("SALÁRIOS", transf.txtDescrContaDebito.Text)
+            transf.Button4.PerformClick()
+            Pesquisar("TRANSFER")
+            transf.txtHistorico.Text = "TRANSFERÊNCIA PARA ATIVIDADE"
+            janelas.Mensagens.Clear()
+            transf.btSalvar.PerformClick()
+            Assert.Equal({"Registro Salvo!"}, janelas.Mensagens)
+            Assert.Equal("6105.X.05", Banco.Valor("SELECT conta_lancto FROM ctb.transferencia_atv_soma WHERE id_empresa = 1"))
+            Assert.Equal(1L, CLng(Banco.Valor("SELECT COUNT(*) FROM ctb.transferencia_atividade WHERE id_empresa = 1 AND descricao_transferencia = 'TRANSFERÊNCIA PARA ATIVIDADE'")))
+
+            transf.btNovo.PerformClick()
+            transf.btPesqContaSoma.PerformClick()
+            Pesquisar("GERAÇÃO")
+            Assert.Equal({"6105.1.05", "SALÁRIOS", "TRANSFERÊNCIA PARA ATIVIDADE"}, {transf.txtContaLanctoImpressao.Text, transf.txtDescrContaDebito.Text, transf.txtHistorico.Text})
+
+            transf.btExcluir.PerformClick()
+            Assert.Equal("Registro excluído!", janelas.Mensagens.Last())
+            Assert.Equal(0L, CLng(Banco.Valor("SELECT COUNT(*) FROM ctb.transferencia_atv_soma") + CLng(Banco.Valor("SELECT COUNT(*) FROM ctb.transferencia_atividade"))))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TransferReportFillsTheActivitiesAndShowsTheEntriesOfOrigin998()
+        CriarPlano()
+        classMySQL.Executar("INSERT INTO diario (id, data, anomes, tipo, id_origem) VALUES (901, '2026-01-31', 202601, 'R', 998)")
+        classMySQL.Executar("INSERT INTO diario_det (id_diario, id_conta, conta_formatada, valor, deb_cred) VALUES " &
+                            "(901, 1, '6105.1.05.01.01.1.001', 300, 'D'), (901, 2, '6105.2.08.01.01.1.001', 100, 'D'), (901, 3, '6105.4.05.01.01.1.001', 400, 'C')")
+        Using janelas As New Janelas()
+            janelas.Entrar().MenuRelatoriosTransferenciaParaAtividades.PerformClick()
+            Janelas.Processar()
+            Dim rel = Janelas.Abertas(Of frmRelTransferenciaAtividades)().Single()
+            rel.btImprimir.PerformClick()
+            Janelas.Processar()
+            Dim rpt = Janelas.Abertas(Of Apoio.UI.frmRelatorio)().Last().cryRpt
+            Assert.EndsWith("relTransferenciaAtividades.rpt", rpt.FileName)
+            Assert.Equal({"6105.1.05.01.01.1.001", "6105.2.08.01.01.1.001", "6105.4.05.01.01.1.001"}, rpt.DataSource.Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("conta"))).OrderBy(Function(c) c))
+            Assert.Equal(300.0, CDbl(Banco.Valor("SELECT valor_geracao FROM rel_trans_atividades WHERE id_usuario = 999 AND atividade = 'Pessoal'")))
+            Assert.Equal(100.0, CDbl(Banco.Valor("SELECT valor_transmissao FROM rel_trans_atividades WHERE id_usuario = 999 AND atividade = 'Serv. Terceiros'")))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ExcelSheetIsImportedIntoTheChosenTableAndExcluirEmptiesIt()
+        classMySQL.Executar("CREATE TABLE IF NOT EXISTS nss.teste_importacao (codigo int, nome varchar(50), valor decimal(10,2))")
+        classMySQL.Executar("INSERT INTO nss.teste_importacao VALUES (99, 'ANTIGO', 1)")
+        Dim arquivo = IO.Path.Combine(IO.Path.GetTempPath(), "importacao_" & Guid.NewGuid().ToString("N") & ".xls")
+        Dim livro As New NPOI.HSSF.UserModel.HSSFWorkbook()
+        Dim folha = livro.CreateSheet("Plan1")
+        For Each linha In {({"codigo", "nome", "valor"}), ({"1", "PARAFUSO", "2,50"}), ({"2", "PORCA", "1,25"})}
+            Dim r = folha.CreateRow(folha.PhysicalNumberOfRows)
+            For i = 0 To 2
+                r.CreateCell(i).SetCellValue(linha(i))
+            Next
+        Next
+        Using saida = IO.File.Create(arquivo)
+            livro.Write(saida)
+        End Using
+        Try
+            Using janelas As New Janelas()
+                janelas.Entrar().ToolStripMenuItem2.PerformClick()
+                Janelas.Processar()
+                Dim imp = Janelas.Abertas(Of frmImportacaoTabelaExcel)().Single()
+                Assert.Contains("nss", imp.cmbBD.Items.Cast(Of Object)().Select(Function(i) CStr(i)))
+                imp.cmbBD.SelectedItem = "nss"
+                Assert.Contains("teste_importacao", imp.cmbTabela.Items.Cast(Of Object)().Select(Function(i) CStr(i)))
+                imp.cmbTabela.SelectedItem = "teste_importacao"
+                imp.txtNomeArqImportacao.Text = arquivo
+                imp.btImportar.PerformClick()
+                Assert.Equal({"Apagar tudo?", "Importação Realizada com Sucesso"}, janelas.Mensagens)
+                Assert.Equal("1:PARAFUSO;2:PORCA", Banco.Valor("SELECT GROUP_CONCAT(CONCAT(codigo, ':', nome) ORDER BY codigo SEPARATOR ';') FROM nss.teste_importacao"))
+                imp.btExcluir.PerformClick()
+                Assert.Equal(0L, CLng(Banco.Valor("SELECT COUNT(*) FROM nss.teste_importacao")))
+            End Using
+        Finally
+            IO.File.Delete(arquivo)
+        End Try
+    End Sub
+End Class
