@@ -42,9 +42,7 @@ Partial Public Class frmExportacaoECD
             Return
         End If
 
-        totArquivo0 += 1
-        linhaArquivoGerado = linhaArquivo
-        GravaRegistro(registro, CStr(dtpAnoRef.Value.Year), Trim(txtVersaoArquivo.Text), linhaArquivoGerado)
+        Gravar(registro, totArquivo0)
     End Sub
 
     ''' <summary>
@@ -80,7 +78,12 @@ Partial Public Class frmExportacaoECD
             Return
         End If
 
-        totArquivoI += 1
+        Gravar(registro, totArquivoI)
+    End Sub
+
+    ' Counts the line in its block and saves it for the year and layout version.
+    Private Sub Gravar(registro As String, ByRef total As Integer)
+        total += 1
         linhaArquivoGerado = linhaArquivo
         GravaRegistro(registro, CStr(dtpAnoRef.Value.Year), Trim(txtVersaoArquivo.Text), linhaArquivoGerado)
     End Sub

@@ -7,10 +7,7 @@ Imports NPOI.SS.UserModel
 Public Class BalanceteTests
     Public Sub New(banco As Banco)
         banco.Garantir()
-        classMySQL.Executar("UPDATE config SET valor = '202601' WHERE chave = 'ano_mes'")
-        CriarPlano()
-        Lancar(New Date(2026, 1, 10), 1000)
-        Lancar(New Date(2026, 1, 20), 250)
+        MesDeLancamentos()
     End Sub
 
     Private Shared Function AbrirBalancete(janelas As Janelas) As frmBalancete_novo
@@ -19,23 +16,8 @@ Public Class BalanceteTests
         Return Janelas.Abertas(Of frmBalancete_novo)().Single()
     End Function
 
-    ' The report the viewer was handed.
-    Private Shared Function Relatorio() As CrystalDecisions.CrystalReports.Engine.ReportDocument
-        Janelas.Processar()
-        Return Janelas.Abertas(Of Apoio.UI.frmRelatorio)().Last().cryRpt
-    End Function
-
     Private Shared Function Linha(rpt As CrystalDecisions.CrystalReports.Engine.ReportDocument, conta As String) As DataRow
         Return rpt.DataSource.Rows.Cast(Of DataRow)().Single(Function(r) CStr(r("conta_impressao")) = conta)
-    End Function
-
-    ' The first sheet's rows, as text (A.. columns).
-    Private Shared Function Planilha(pasta As String) As List(Of String())
-        Using arquivo = IO.File.OpenRead(IO.Directory.GetFiles(pasta, "*.xlsx").Single())
-            Dim folha = New NPOI.XSSF.UserModel.XSSFWorkbook(arquivo).GetSheetAt(0)
-            Return Enumerable.Range(0, folha.LastRowNum + 1).Select(
-                Function(i) If(folha.GetRow(i) Is Nothing, New String() {}, folha.GetRow(i).Cells.Select(Function(c) c.ToString()).ToArray())).ToList()
-        End Using
     End Function
 
     <Fact>
@@ -43,7 +25,7 @@ Public Class BalanceteTests
         Using janelas As New Janelas()
             Dim bmp = AbrirBalancete(janelas)
             bmp.btImprimir.PerformClick()
-            Dim rpt = Relatorio()
+            Dim rpt = Janelas.Relatorio()
             Assert.EndsWith("relBMP.rpt", rpt.FileName)
             Assert.Equal(1250.0, CDbl(Linha(rpt, Caixa)("debito")))
             Assert.Equal(-1250.0, CDbl(Linha(rpt, Capital)("saldo_atual")))
@@ -58,12 +40,12 @@ Public Class BalanceteTests
 
     <Fact>
     Public Sub MonthlyExportWorkbookHoldsTheAccountsLevelsAndTotals()
-        Dim pasta = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "ctb_bmp_" & Guid.NewGuid().ToString("N"))).FullName
+        Dim pasta = Janelas.PastaTemporaria()
         Using janelas As New Janelas(pasta)
             AbrirBalancete(janelas).btExportar.PerformClick()
             Assert.StartsWith("Arquivo ", janelas.Mensagens.Last())
         End Using
-        Dim linhas = Planilha(pasta)
+        Dim linhas = Janelas.Planilha(pasta)
         IO.Directory.Delete(pasta, True)
         Assert.Equal("Cooperativa Exemplo Ltda", linhas(0)(0))
         Assert.Equal({"CONTA CONTÁBIL", "GRAU", "NOME DA CONTA CONTÁBIL", "SALDO ANTERIOR", "DÉBITO", "CRÉDITO", "SALDO ATUAL"}, linhas(3))
@@ -83,7 +65,7 @@ Public Class BalanceteTests
             bmp.dtpAcumuladoFinal.Value = New Date(2026, 1, 1)
             bmp.rbSocietario.Checked = True
             bmp.btImprimir.PerformClick()
-            Dim rpt = Relatorio()
+            Dim rpt = Janelas.Relatorio()
             Assert.Equal(1250.0, CDbl(Linha(rpt, Caixa)("debito")))
             Assert.Equal(1, rpt.DataSource.Rows.Cast(Of DataRow)().Count(Function(r) CStr(r("conta_impressao")) = Caixa))
             Assert.Equal(1, CInt(rpt.Parameters("pAcumuladoMesAberto")))
@@ -93,7 +75,7 @@ Public Class BalanceteTests
 
     <Fact>
     Public Sub AnnualExportHasTheTwelveMonthsAndAnnualPrintTheirRows()
-        Dim pasta = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "ctb_bmp_" & Guid.NewGuid().ToString("N"))).FullName
+        Dim pasta = Janelas.PastaTemporaria()
         Using janelas As New Janelas(pasta)
             Dim bmp = AbrirBalancete(janelas)
             bmp.chkAnual.Checked = True
@@ -101,11 +83,11 @@ Public Class BalanceteTests
             bmp.dtpAnualFinal.Value = New Date(2026, 12, 1)
             bmp.btExportar.PerformClick()
             bmp.btImprimir.PerformClick()
-            Dim rpt = Relatorio()
+            Dim rpt = Janelas.Relatorio()
             Assert.EndsWith("relBMPAnual.rpt", rpt.FileName)
             Assert.Equal(1250.0, CDbl(rpt.DataSource.Rows.Cast(Of DataRow)().Single(Function(r) CStr(r("conta")) = Caixa)("deb_cred1")))
         End Using
-        Dim linhas = Planilha(pasta)
+        Dim linhas = Janelas.Planilha(pasta)
         IO.Directory.Delete(pasta, True)
         Assert.Equal({"JANEIRO", "FEVEREIRO", "MARÇO", "ABRIL", "MAIO", "JUNHO", "JULHO", "AGOSTO", "SETEMBRO", "OUTUBRO", "NOVEMBRO", "DEZEMBRO"}, linhas(3).Skip(4).Take(12))
         Dim linhaCaixa = linhas.Single(Function(l) l.Length > 0 AndAlso l(0) = Caixa)
@@ -114,7 +96,7 @@ Public Class BalanceteTests
 
     <Fact>
     Public Sub XmlHoldsTheMonthsAccounts()
-        Dim pasta = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "ctb_bmp_" & Guid.NewGuid().ToString("N"))).FullName
+        Dim pasta = Janelas.PastaTemporaria()
         Using janelas As New Janelas(pasta)
             AbrirBalancete(janelas).btExportarXML.PerformClick()
             Assert.StartsWith("Arquivo ", janelas.Mensagens.Last())
@@ -138,22 +120,19 @@ Public Class BalanceteTests
             bmp.txtContaFinal.Text = "2999.9.99.99.99.9.999"
             bmp.btImprimir.PerformClick()
             Assert.Empty(janelas.Mensagens)
-            Dim rpt = Relatorio()
+            Dim rpt = Janelas.Relatorio()
             Assert.Contains(rpt.DataSource.Rows.Cast(Of DataRow)(), Function(r) CStr(r("conta_impressao")) = Capital)
             Assert.All(rpt.DataSource.Rows.Cast(Of DataRow)(), Sub(r) Assert.StartsWith("2", CStr(r("conta_formatada"))))
             Assert.Equal(0, CInt(rpt.Parameters("pDiferenca")))
 
             bmp.rbLista.Checked = True
             bmp.btPesqConta.PerformClick()
-            Janelas.Processar()
-            Dim pesquisa = Janelas.Abertas(Of Apoio.UI.frmPesquisaSimples)().Single()
-            pesquisa.Controls.Find("txtPesquisa", True)(0).Text = Caixa
-            pesquisa.GetType().GetMethod("Selecionar", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(pesquisa, Nothing)
+            Janelas.Pesquisar(Caixa)
             Assert.Equal("CONTA " & Caixa, bmp.txtDescricao.Text)
             bmp.btADDConta.PerformClick()
             Assert.Equal(Caixa, bmp.lvConta.Items(0).SubItems(1).Text)
             bmp.btImprimir.PerformClick()
-            rpt = Relatorio()
+            rpt = Janelas.Relatorio()
             Assert.Equal({"1111", "1111.1", "1111.1.01", "1111.1.01.01", "1111.1.01.01.01", "1111.1.01.01.01.1", Caixa},
                          rpt.DataSource.Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("conta_impressao"))).OrderBy(Function(c) c.Length))
         End Using
@@ -161,14 +140,14 @@ Public Class BalanceteTests
 
     <Fact>
     Public Sub RegSocFisExportHasTheThreeBooksBalances()
-        Dim pasta = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "ctb_bmp_" & Guid.NewGuid().ToString("N"))).FullName
+        Dim pasta = Janelas.PastaTemporaria()
         Using janelas As New Janelas(pasta)
             Dim bmp = AbrirBalancete(janelas)
             bmp.rbRegSocFis.Checked = True
             Assert.False(bmp.btImprimir.Enabled)
             bmp.btExportar.PerformClick()
         End Using
-        Dim linhas = Planilha(pasta)
+        Dim linhas = Janelas.Planilha(pasta)
         IO.Directory.Delete(pasta, True)
         Assert.Equal({"SALDO REG", "SALDO SOC", "SALDO FIC"}, linhas(3).Skip(2))
         Assert.Equal({"1250", "1250", "1250"}, linhas.Single(Function(l) l.Length > 0 AndAlso l(0) = Caixa).Skip(2))

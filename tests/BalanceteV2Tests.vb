@@ -6,10 +6,7 @@ Imports IO = System.IO
 Public Class BalanceteV2Tests
     Public Sub New(banco As Banco)
         banco.Garantir()
-        classMySQL.Executar("UPDATE config SET valor = '202601' WHERE chave = 'ano_mes'")
-        CriarPlano()
-        Lancar(New Date(2026, 1, 10), 1000)
-        Lancar(New Date(2026, 1, 20), 250)
+        MesDeLancamentos()
     End Sub
 
     Private Shared Function Abrir(janelas As Janelas) As frmRelBalancete
@@ -18,21 +15,8 @@ Public Class BalanceteV2Tests
         Return Janelas.Abertas(Of frmRelBalancete)().Single()
     End Function
 
-    Private Shared Function Relatorio() As CrystalDecisions.CrystalReports.Engine.ReportDocument
-        Janelas.Processar()
-        Return Janelas.Abertas(Of Apoio.UI.frmRelatorio)().Last().cryRpt
-    End Function
-
     Private Shared Function Valor(tabela As DataTable, conta As String, coluna As String) As Double
         Return CDbl(tabela.Rows.Cast(Of DataRow)().Single(Function(r) CStr(r("conta_impressao")) = conta)(coluna))
-    End Function
-
-    Private Shared Function Planilha(pasta As String) As List(Of String())
-        Using arquivo = IO.File.OpenRead(IO.Directory.GetFiles(pasta, "*.xlsx").Single())
-            Dim folha = New NPOI.XSSF.UserModel.XSSFWorkbook(arquivo).GetSheetAt(0)
-            Return Enumerable.Range(0, folha.LastRowNum + 1).Select(
-                Function(i) If(folha.GetRow(i) Is Nothing, New String() {}, folha.GetRow(i).Cells.Select(Function(c) c.ToString()).ToArray())).ToList()
-        End Using
     End Function
 
     <Fact>
@@ -53,7 +37,7 @@ Public Class BalanceteV2Tests
     ' Normal, Normal accumulated and Saldos, printed and exported.
     <Fact>
     Public Sub EachModelPrintsAndExportsItsRowsAndTotals()
-        Dim pasta = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "ctb_rb_" & Guid.NewGuid().ToString("N"))).FullName
+        Dim pasta = Janelas.PastaTemporaria()
         Using janelas As New Janelas(pasta)
             Dim rb = Abrir(janelas)
             rb.btProcessar.PerformClick()
@@ -61,32 +45,32 @@ Public Class BalanceteV2Tests
             ProcessarBalancete("R", 202601, rb.pgb, False)
 
             rb.btImprimir.PerformClick()
-            Dim rpt = Relatorio()
+            Dim rpt = Janelas.Relatorio()
             Assert.EndsWith("relBMP.rpt", rpt.FileName)
             Assert.Equal(1250.0, Valor(rpt.DataSource, Caixa, "debito"))
             Assert.Equal({1250.0, 1250.0, 0.0}, {CDbl(rpt.Parameters("pTTDebito")), CDbl(rpt.Parameters("pTTCredito")), CDbl(rpt.Parameters("pDiferenca"))})
             rb.btExportar.PerformClick()
-            Dim linhas = Planilha(pasta)
+            Dim linhas = Janelas.Planilha(pasta)
             Assert.Equal({"1250", "1250"}, {linhas.Single(Function(l) l.Length > 0 AndAlso l(0) = Caixa)(3), linhas.Last().Last()})
             IO.File.Delete(IO.Directory.GetFiles(pasta).Single())
 
             rb.chkAcumulado.Checked = True
             rb.btImprimir.PerformClick()
-            rpt = Relatorio()
+            rpt = Janelas.Relatorio()
             Assert.Equal(1250.0, Valor(rpt.DataSource, Caixa, "debito"))
             Assert.Equal(1, rpt.DataSource.Rows.Cast(Of DataRow)().Count(Function(r) CStr(r("conta_impressao")) = Caixa))
             rb.btExportar.PerformClick()
-            Assert.Equal("1250", Planilha(pasta).Single(Function(l) l.Length > 0 AndAlso l(0) = Caixa)(3))
+            Assert.Equal("1250", Janelas.Planilha(pasta).Single(Function(l) l.Length > 0 AndAlso l(0) = Caixa)(3))
             IO.File.Delete(IO.Directory.GetFiles(pasta).Single())
             rb.chkAcumulado.Checked = False
 
             rb.cmbModelo.SelectedIndex = 1
             rb.btImprimir.PerformClick()
-            rpt = Relatorio()
+            rpt = Janelas.Relatorio()
             Assert.EndsWith("relBMPSaldo.rpt", rpt.FileName)
             Assert.Equal(1250.0, Valor(rpt.DataSource, Caixa, "saldo_reg"))
             rb.btExportar.PerformClick()
-            Assert.Equal("1250", Planilha(pasta).Single(Function(l) l.Length > 0 AndAlso l(0) = Caixa)(2))
+            Assert.Equal("1250", Janelas.Planilha(pasta).Single(Function(l) l.Length > 0 AndAlso l(0) = Caixa)(2))
         End Using
         IO.Directory.Delete(pasta, True)
     End Sub
@@ -101,17 +85,14 @@ Public Class BalanceteV2Tests
             rb.txtContaInicial.Text = "2000.0.00.00.00.0.000"
             rb.txtContaFinal.Text = "2999.9.99.99.99.9.999"
             rb.btImprimir.PerformClick()
-            Assert.All(Relatorio().DataSource.Rows.Cast(Of DataRow)(), Sub(r) Assert.StartsWith("2", CStr(r("conta_formatada"))))
+            Assert.All(Janelas.Relatorio().DataSource.Rows.Cast(Of DataRow)(), Sub(r) Assert.StartsWith("2", CStr(r("conta_formatada"))))
 
             rb.rbLista.Checked = True
             rb.btPesqConta.PerformClick()
-            Janelas.Processar()
-            Dim pesquisa = Janelas.Abertas(Of Apoio.UI.frmPesquisaSimples)().Single()
-            pesquisa.Controls.Find("txtPesquisa", True)(0).Text = Caixa
-            pesquisa.GetType().GetMethod("Selecionar", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(pesquisa, Nothing)
+            Janelas.Pesquisar(Caixa)
             rb.btADDConta.PerformClick()
             rb.btImprimir.PerformClick()
-            Dim contas = Relatorio().DataSource.Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("conta_impressao"))).ToList()
+            Dim contas = Janelas.Relatorio().DataSource.Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("conta_impressao"))).ToList()
             Assert.Contains(Caixa, contas)
             Assert.All(contas, Sub(c) Assert.StartsWith("1111", c))
         End Using

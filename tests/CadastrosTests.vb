@@ -10,17 +10,10 @@ Public Class CadastrosTests
         classMySQL.Executar("UPDATE config SET valor = '202601' WHERE chave = 'ano_mes'")
     End Sub
 
-    Private Shared Sub Pesquisar(filtro As String)
-        Janelas.Processar()
-        Dim pesquisa = Janelas.Abertas(Of Apoio.UI.frmPesquisaSimples)().Last()
-        pesquisa.Controls.Find("txtPesquisa", True)(0).Text = filtro
-        pesquisa.GetType().GetMethod("Selecionar", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(pesquisa, Nothing)
-    End Sub
-
     <Fact>
     Public Sub DemonstrativoSavesLoadsCalculatesExportsAndDeletes()
         classMySQL.Executar("DELETE FROM ctb.plano_contas_referencial")
-        Dim pasta = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "ctb_dem_" & Guid.NewGuid().ToString("N"))).FullName
+        Dim pasta = Janelas.PastaTemporaria()
         Using janelas As New Janelas(pasta)
             janelas.Entrar().PlanoDeCódigosDemonstrativosToolStripMenuItem.PerformClick()
             Janelas.Processar()
@@ -51,7 +44,7 @@ Public Class CadastrosTests
 
             dem.btNovo.PerformClick()
             dem.btLocalizar.PerformClick()
-            Pesquisar("BANCOS")
+            Janelas.Pesquisar("BANCOS")
             Assert.Equal({"1.02", "BANCOS"}, {dem.txtCodigoString.Text, dem.txtDescricao.Text})
 
             janelas.Mensagens.Clear()
@@ -91,17 +84,17 @@ Public Class CadastrosTests
             Assert.Equal(0L, CLng(Banco.Valor("SELECT COUNT(*) FROM ctb.transferencia_atv_soma")))
 
             transf.btPesqContaSoma.PerformClick()
-            Pesquisar("GERAÇÃO")
+            Janelas.Pesquisar("GERAÇÃO")
             Assert.Equal("6105.1", transf.txtContaAdmImpressao.Text)
             transf.Button6.PerformClick()
-            Pesquisar("PESSOAL")
+            Janelas.Pesquisar("PESSOAL")
             transf.txtIdContaDebito.Text = id("6105.1.05.01.01.1.001")
             transf.txtIdContaDebito.Focus()
             transf.txtHistorico.Focus()
             Janelas.Processar()
             Assert.Equal("SALÁRIOS", transf.txtDescrContaDebito.Text)
             transf.Button4.PerformClick()
-            Pesquisar("TRANSFER")
+            Janelas.Pesquisar("TRANSFER")
             transf.txtHistorico.Text = "TRANSFERÊNCIA PARA ATIVIDADE"
             janelas.Mensagens.Clear()
             transf.btSalvar.PerformClick()
@@ -111,7 +104,7 @@ Public Class CadastrosTests
 
             transf.btNovo.PerformClick()
             transf.btPesqContaSoma.PerformClick()
-            Pesquisar("GERAÇÃO")
+            Janelas.Pesquisar("GERAÇÃO")
             Assert.Equal({"6105.1.05", "SALÁRIOS", "TRANSFERÊNCIA PARA ATIVIDADE"}, {transf.txtContaLanctoImpressao.Text, transf.txtDescrContaDebito.Text, transf.txtHistorico.Text})
 
             transf.btExcluir.PerformClick()

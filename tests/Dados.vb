@@ -37,6 +37,14 @@ Public Module Dados
         Next
     End Sub
 
+    ' The open month 01/2026 with two entries (1000 and 250) from Caixa to Capital.
+    Public Sub MesDeLancamentos()
+        classMySQL.Executar("UPDATE config SET valor = '202601' WHERE chave = 'ano_mes'")
+        CriarPlano()
+        Lancar(New Date(2026, 1, 10), 1000)
+        Lancar(New Date(2026, 1, 20), 250)
+    End Sub
+
     ' An entry of the book (tipo R, S …): valor debited to Caixa and credited to Capital.
     Public Sub Lancar(data As Date, valor As Double, Optional tipo As String = "R")
         ExecutarComParametros("INSERT INTO diario (data, anomes, tipo) VALUES (@p0, @p1, @p2)", data, CInt(Format(data, "yyyyMM")), tipo)

@@ -69,6 +69,33 @@ Public Class Janelas
         Return Padrao(Of CTB.NET.frmPrincipal)()
     End Function
 
+    ' Picks, in the search window just opened, the first row that holds filtro.
+    Public Shared Sub Pesquisar(filtro As String)
+        Processar()
+        Dim pesquisa = Abertas(Of Apoio.UI.frmPesquisaSimples)().Last()
+        pesquisa.Controls.Find("txtPesquisa", True)(0).Text = filtro
+        pesquisa.GetType().GetMethod("Selecionar", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(pesquisa, Nothing)
+    End Sub
+
+    ' The report the viewer was last handed.
+    Public Shared Function Relatorio() As CrystalDecisions.CrystalReports.Engine.ReportDocument
+        Processar()
+        Return Abertas(Of Apoio.UI.frmRelatorio)().Last().cryRpt
+    End Function
+
+    ' The first sheet of the workbook written in pasta, its rows as text.
+    Public Shared Function Planilha(pasta As String) As List(Of String())
+        Using arquivo = IO.File.OpenRead(IO.Directory.GetFiles(pasta, "*.xlsx").Single())
+            Dim folha = New NPOI.XSSF.UserModel.XSSFWorkbook(arquivo).GetSheetAt(0)
+            Return Enumerable.Range(0, folha.LastRowNum + 1).Select(
+                Function(i) If(folha.GetRow(i) Is Nothing, New String() {}, folha.GetRow(i).Cells.Select(Function(c) c.ToString()).ToArray())).ToList()
+        End Using
+    End Function
+
+    Public Shared Function PastaTemporaria() As String
+        Return IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "ctb_" & Guid.NewGuid().ToString("N"))).FullName
+    End Function
+
     ' Closes what the test left open (hidden windows too), so the next test starts clean.
     Public Sub Dispose() Implements IDisposable.Dispose
         For Each janela In Application.OpenForms.Cast(Of Form)().ToList()

@@ -7,10 +7,7 @@ Imports IO = System.IO
 Public Class SistemasTests
     Public Sub New(banco As Banco)
         banco.Garantir()
-        classMySQL.Executar("UPDATE config SET valor = '202601' WHERE chave = 'ano_mes'")
-        CriarPlano()
-        Lancar(New Date(2026, 1, 10), 1000)
-        Lancar(New Date(2026, 1, 20), 250)
+        MesDeLancamentos()
         For Each tabela In {"almox.plano_contas", "almox.almox", "almox.material_detalhe", "almox.fechamento_diario", "imob.plano_contas", "imob.imob",
                             "vida.cad_conta", "vida.cad_ordem", "vida.cad_tipo_ordem", "vida.cad_tipo_custo", "vida.lan_custo"}
             classMySQL.Executar("DELETE FROM " & tabela)
@@ -29,13 +26,6 @@ Public Class SistemasTests
         classMySQL.Executar("DROP TABLE IF EXISTS contabilizacao")
     End Sub
 
-    Private Shared Sub Pesquisar(filtro As String)
-        Janelas.Processar()
-        Dim pesquisa = Janelas.Abertas(Of Apoio.UI.frmPesquisaSimples)().Last()
-        pesquisa.Controls.Find("txtPesquisa", True)(0).Text = filtro
-        pesquisa.GetType().GetMethod("Selecionar", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(pesquisa, Nothing)
-    End Sub
-
     ' Maps, as the Contabilização form saves them, Caixa to the Almox account, Capital to the
     ' Imob account (Imobilizado) and Caixa to the Vida account (ODI).
     Private Shared Sub Mapear(janelas As Janelas, principal As frmPrincipal)
@@ -44,14 +34,14 @@ Public Class SistemasTests
         Dim cadastro = Janelas.Abertas(Of FrmCadastroContas)().Single()
         For Each mapa In {({Caixa, "1 - Almoxarifado", "MATERIAL", ""}), ({Capital, "3 - Patrimônio", "MÁQUINAS", "Imobilizado"}), ({Caixa, "2 - Ordens em Curso", "V1", "ODI"})}
             cadastro.btBuscaContaContabilidade.PerformClick()
-            Pesquisar(mapa(0))
+            Janelas.Pesquisar(mapa(0))
             cadastro.cboSistemas.SelectedItem = mapa(1)
             If mapa(3) <> "" Then
                 Dim tipo = If(mapa(3) = "ODI", cadastro.cboTipoVida, cadastro.cboTipo)
                 tipo.SelectedItem = mapa(3)
             End If
             cadastro.btBuscaContaSistema.PerformClick()
-            Pesquisar(mapa(2))
+            Janelas.Pesquisar(mapa(2))
             cadastro.ToolStripButton1.PerformClick()
         Next
         Assert.Equal(Enumerable.Repeat("Registro salvo com sucesso.", 3), janelas.Mensagens)
@@ -76,10 +66,10 @@ Public Class SistemasTests
             janelas.Mensagens.Clear()
 
             cadastro.btBuscaContaContabilidade.PerformClick()
-            Pesquisar(Caixa)
+            Janelas.Pesquisar(Caixa)
             cadastro.cboSistemas.SelectedItem = "1 - Almoxarifado"
             cadastro.btBuscaContaSistema.PerformClick()
-            Pesquisar("MATERIAL")
+            Janelas.Pesquisar("MATERIAL")
             cadastro.ToolStripButton1.PerformClick()
             Assert.StartsWith("Existe uma conta configurada para esse sistema.", janelas.Mensagens.Single())
             Assert.Equal(3L, CLng(Banco.Valor("SELECT COUNT(*) FROM contabilizacao")))
@@ -129,7 +119,7 @@ Public Class SistemasTests
 
     <Fact>
     Public Sub RelatorioDeSaldosPrintsAndExportsLedgerAndAlmoxBalances()
-        Dim pasta = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "ctb_saldos_" & Guid.NewGuid().ToString("N"))).FullName
+        Dim pasta = Janelas.PastaTemporaria()
         Using janelas As New Janelas(pasta)
             Dim principal = janelas.Entrar()
             Mapear(janelas, principal)
