@@ -154,7 +154,7 @@ Partial Public Class frmBalancete_novo
         For dblNumeroAnomesIni = Format(Me.dtpAcumuladoInicial.Value, "yyyyMM") To Format(Me.dtpAcumuladoFinal.Value, "yyyyMM")
             If dblNumeroAnomesIni = Format(DataInicialAberto, "yyyyMM") Then
                 classMySQL.Executar("SET autocommit=0;", True, True)
-                ProcessarBalancete(strTipo, Format(DataInicialAberto, "yyyyMM"), pgb, False) 'conta de resultado será zerada
+                ProcessarBalancete(strTipo, Format(DataInicialAberto, "yyyyMM"), pgb, True) 'sem o encerramento: período 13, que a soma abaixo lê
                 classMySQL.Executar("SET autocommit=1;", True, True)
                 ' This tells the report that the open month was recalculated for this print.
                 intAcumuladoMesAberto = 1

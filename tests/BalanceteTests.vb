@@ -73,6 +73,27 @@ Public Class BalanceteTests
         End Using
     End Sub
 
+    ' Without the closing: December's movement less the closing entries (origin 996).
+    <Fact>
+    Public Sub AccumulatedPrintWithoutClosingLeavesTheClosingEntriesOut()
+        classMySQL.Executar("UPDATE config SET valor = '202612' WHERE chave = 'ano_mes'")
+        Lancar(New Date(2026, 12, 10), 400)
+        Lancar(New Date(2026, 12, 31), 90)
+        classMySQL.Executar("UPDATE diario SET id_origem = 996 WHERE data = '2026-12-31'")
+        Using janelas As New Janelas()
+            Dim bmp = AbrirBalancete(janelas)
+            Assert.True(bmp.chkSemEncerramento.Enabled)
+            bmp.chkSemEncerramento.Checked = True
+            bmp.chkAcumulado.Checked = True
+            bmp.dtpAcumuladoInicial.Value = New Date(2026, 12, 1)
+            bmp.dtpAcumuladoFinal.Value = New Date(2026, 12, 1)
+            bmp.btImprimir.PerformClick()
+            Dim rpt = Janelas.Relatorio()
+            Assert.Equal(400.0, CDbl(Linha(rpt, Caixa)("debito")))
+            Assert.Equal(1, CInt(rpt.Parameters("pAcumuladoMesAberto")))
+        End Using
+    End Sub
+
     <Fact>
     Public Sub AnnualExportHasTheTwelveMonthsAndAnnualPrintTheirRows()
         Dim pasta = Janelas.PastaTemporaria()
