@@ -1,18 +1,7 @@
 ' The windows that the menus open and whose screens are not part of this code: each is a plain
-' window titled as its menu item.
-Public Class frmSemTela
-    Inherits Form
-
-    Public Sub New(titulo As String)
-        Text = titulo
-        ClientSize = New Size(600, 400)
-        Controls.Add(New Label With {.Dock = DockStyle.Fill, .TextAlign = ContentAlignment.MiddleCenter,
-                                     .Text = "A tela """ & titulo & """ não faz parte deste código."})
-    End Sub
-End Class
-
+' window titled as its menu item (Apoio.UI.frmSemTela).
 Public Class frmCadastroPlanoContas
-    Inherits frmSemTela
+    Inherits Apoio.UI.frmSemTela
 
     Public Sub New()
         MyBase.New("Plano de Contas")
@@ -20,7 +9,7 @@ Public Class frmCadastroPlanoContas
 End Class
 
 Public Class frmCadastroPlanoContasRef
-    Inherits frmSemTela
+    Inherits Apoio.UI.frmSemTela
 
     Public Sub New()
         MyBase.New("Plano Referencial")
@@ -28,7 +17,7 @@ Public Class frmCadastroPlanoContasRef
 End Class
 
 Public Class frmCadastroLote
-    Inherits frmSemTela
+    Inherits Apoio.UI.frmSemTela
 
     Public Sub New()
         MyBase.New("Lote")
@@ -36,7 +25,7 @@ Public Class frmCadastroLote
 End Class
 
 Public Class frmCadastroHistorico
-    Inherits frmSemTela
+    Inherits Apoio.UI.frmSemTela
 
     Public Sub New()
         MyBase.New("Histórico")
@@ -44,7 +33,7 @@ Public Class frmCadastroHistorico
 End Class
 
 Public Class frmCadastroEmpresa
-    Inherits frmSemTela
+    Inherits Apoio.UI.frmSemTela
 
     Public Sub New()
         MyBase.New("Empresa")
@@ -52,7 +41,7 @@ Public Class frmCadastroEmpresa
 End Class
 
 Public Class frmLanctoSimples
-    Inherits frmSemTela
+    Inherits Apoio.UI.frmSemTela
 
     Public Sub New()
         MyBase.New("Lançamento partida Simples")
@@ -60,7 +49,7 @@ Public Class frmLanctoSimples
 End Class
 
 Public Class frmLanctoDuplo
-    Inherits frmSemTela
+    Inherits Apoio.UI.frmSemTela
 
     Public Sub New()
         MyBase.New("Lançamento partida Dupla")
@@ -68,7 +57,7 @@ Public Class frmLanctoDuplo
 End Class
 
 Public Class frmLanctoExclusao
-    Inherits frmSemTela
+    Inherits Apoio.UI.frmSemTela
 
     Public Sub New()
         MyBase.New("Exclusão de Lançamentos")
@@ -76,7 +65,7 @@ Public Class frmLanctoExclusao
 End Class
 
 Public Class frmTransfenciaAtividades
-    Inherits frmSemTela
+    Inherits Apoio.UI.frmSemTela
 
     Public Sub New()
         MyBase.New("Transferência para Atividades")
@@ -84,7 +73,7 @@ Public Class frmTransfenciaAtividades
 End Class
 
 Public Class frmEncerramentoAnual
-    Inherits frmSemTela
+    Inherits Apoio.UI.frmSemTela
 
     Public Sub New()
         MyBase.New("Encerramento Anual")
@@ -92,7 +81,7 @@ Public Class frmEncerramentoAnual
 End Class
 
 Public Class frmManutencaoPosicaoMensal_novo
-    Inherits frmSemTela
+    Inherits Apoio.UI.frmSemTela
 
     Public Sub New()
         MyBase.New("Manutenção da Posição Mensal")
@@ -100,7 +89,7 @@ Public Class frmManutencaoPosicaoMensal_novo
 End Class
 
 Public Class frmExportacaoBMP
-    Inherits frmSemTela
+    Inherits Apoio.UI.frmSemTela
 
     Public Sub New()
         MyBase.New("Exportação BMP")
@@ -108,7 +97,7 @@ Public Class frmExportacaoBMP
 End Class
 
 Public Class frmImportacaoPlanilhaLancto
-    Inherits frmSemTela
+    Inherits Apoio.UI.frmSemTela
 
     Public Sub New()
         MyBase.New("Planilha de Lançamentos")
@@ -116,7 +105,7 @@ Public Class frmImportacaoPlanilhaLancto
 End Class
 
 Public Class frmImportacaoTxtLancto
-    Inherits frmSemTela
+    Inherits Apoio.UI.frmSemTela
 
     Public Sub New()
         MyBase.New("Arquivo de Lançamentos")
@@ -124,7 +113,7 @@ Public Class frmImportacaoTxtLancto
 End Class
 
 Public Class frmRelRazao
-    Inherits frmSemTela
+    Inherits Apoio.UI.frmSemTela
 
     Public Sub New()
         MyBase.New("Razão")
@@ -132,7 +121,7 @@ Public Class frmRelRazao
 End Class
 
 Public Class frmRelDiario
-    Inherits frmSemTela
+    Inherits Apoio.UI.frmSemTela
 
     Public Sub New()
         MyBase.New("Diário")
@@ -140,7 +129,7 @@ Public Class frmRelDiario
 End Class
 
 Public Class frmRelBalancoPatrimonial
-    Inherits frmSemTela
+    Inherits Apoio.UI.frmSemTela
 
     Public Sub New()
         MyBase.New("BP - Balanço Patrimonial")
@@ -148,7 +137,7 @@ Public Class frmRelBalancoPatrimonial
 End Class
 
 Public Class frmRelDRE
-    Inherits frmSemTela
+    Inherits Apoio.UI.frmSemTela
 
     Public Sub New()
         MyBase.New("DRE - Demonstração de Resultado do Exercício")
@@ -156,7 +145,7 @@ Public Class frmRelDRE
 End Class
 
 Public Class frmRelDMPL
-    Inherits frmSemTela
+    Inherits Apoio.UI.frmSemTela
 
     Public Sub New()
         MyBase.New("DMPL - Demonstração de Mutação do Patrimônio Líquido")
@@ -164,7 +153,7 @@ Public Class frmRelDMPL
 End Class
 
 Public Class frmRelPlanoContas
-    Inherits frmSemTela
+    Inherits Apoio.UI.frmSemTela
 
     Public Sub New()
         MyBase.New("Relatório do Plano de Contas")
@@ -172,7 +161,7 @@ Public Class frmRelPlanoContas
 End Class
 
 Public Class frmRelErro
-    Inherits frmSemTela
+    Inherits Apoio.UI.frmSemTela
 
     Public Sub New()
         MyBase.New("Erros")
@@ -180,7 +169,7 @@ Public Class frmRelErro
 End Class
 
 Public Class frmMySqlConfig
-    Inherits frmSemTela
+    Inherits Apoio.UI.frmSemTela
 
     Public Sub New()
         MyBase.New("Configurar Conexão")
@@ -188,7 +177,7 @@ Public Class frmMySqlConfig
 End Class
 
 Public Class frmMySqlBackUp
-    Inherits frmSemTela
+    Inherits Apoio.UI.frmSemTela
 
     Public Sub New()
         MyBase.New("Criar Backup")
@@ -196,7 +185,7 @@ Public Class frmMySqlBackUp
 End Class
 
 Public Class frmMySqlRestore
-    Inherits frmSemTela
+    Inherits Apoio.UI.frmSemTela
 
     Public Sub New()
         MyBase.New("Restaurar Backup")
@@ -204,7 +193,7 @@ Public Class frmMySqlRestore
 End Class
 
 Public Class frm2014RelPagar
-    Inherits frmSemTela
+    Inherits Apoio.UI.frmSemTela
 
     Public Sub New()
         MyBase.New("Fornecedores à Pagar")
@@ -212,7 +201,7 @@ Public Class frm2014RelPagar
 End Class
 
 Public Class frmImportacaoContabAntigo
-    Inherits frmSemTela
+    Inherits Apoio.UI.frmSemTela
 
     Public Sub New()
         MyBase.New("Importação Contab")
@@ -220,7 +209,7 @@ Public Class frmImportacaoContabAntigo
 End Class
 
 Public Class frmImportacaoPlanoConta
-    Inherits frmSemTela
+    Inherits Apoio.UI.frmSemTela
 
     Public Sub New()
         MyBase.New("Plano de Contas e PC Referencial")
@@ -228,7 +217,7 @@ Public Class frmImportacaoPlanoConta
 End Class
 
 Public Class frmPesquisarDebCred
-    Inherits frmSemTela
+    Inherits Apoio.UI.frmSemTela
 
     Public Sub New()
         MyBase.New("Pesquisa Dif Deb/Cred")
@@ -236,7 +225,7 @@ Public Class frmPesquisarDebCred
 End Class
 
 Public Class frmTeste
-    Inherits frmSemTela
+    Inherits Apoio.UI.frmSemTela
 
     Public Sub New()
         MyBase.New("Testes")
@@ -244,7 +233,7 @@ Public Class frmTeste
 End Class
 
 Public Class frmVerificacaoPlanoContas
-    Inherits frmSemTela
+    Inherits Apoio.UI.frmSemTela
 
     Public Sub New()
         MyBase.New("Verificação plano de contas")
@@ -252,7 +241,7 @@ Public Class frmVerificacaoPlanoContas
 End Class
 
 Public Class frmContasECD
-    Inherits frmSemTela
+    Inherits Apoio.UI.frmSemTela
 
     Public Sub New()
         MyBase.New("Manutenção contas ECD")
@@ -260,7 +249,7 @@ Public Class frmContasECD
 End Class
 
 Public Class frmManutencaoLimparTabelas
-    Inherits frmSemTela
+    Inherits Apoio.UI.frmSemTela
 
     Public Sub New()
         MyBase.New("Limpar e otimizar tabelas")
@@ -268,7 +257,7 @@ Public Class frmManutencaoLimparTabelas
 End Class
 
 Public Class frmLocalizarLancto
-    Inherits frmSemTela
+    Inherits Apoio.UI.frmSemTela
 
     Public Sub New()
         MyBase.New("Localizar Lançamento")

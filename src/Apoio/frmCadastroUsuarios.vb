@@ -1,9 +1,8 @@
 ' Cadastro de Usuários: its screen is not part of this code; the menu opens this plain window.
 Public Class frmCadastroUsuarios
-    Inherits Form
+    Inherits frmSemTela
 
     Public Sub New()
-        Text = "Usuários"
-        ClientSize = New Size(500, 300)
+        MyBase.New("Usuários")
     End Sub
 End Class

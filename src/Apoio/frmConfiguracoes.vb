@@ -1,9 +1,8 @@
 ' Configurações: its screen is not part of this code; the menu opens this plain window.
 Public Class frmConfiguracoes
-    Inherits Form
+    Inherits frmSemTela
 
     Public Sub New()
-        Text = "Configurações"
-        ClientSize = New Size(500, 300)
+        MyBase.New("Configurações")
     End Sub
 End Class
