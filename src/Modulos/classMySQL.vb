@@ -50,16 +50,7 @@ Public Module classMySQL
 
     ' Runs a statement; registros receives the count of rows it matched (0 when an UPDATE found none).
     Public Function Executar(sql As String, Optional mostrarErro As Boolean = False, Optional gravarErro As Boolean = False, Optional ByRef registros As Double = 0) As Boolean
-        Try
-            Dim afetados As Object = 0
-            dbConnection.Execute(sql, afetados)
-            registros = CDbl(afetados)
-            Return True
-        Catch ex As Exception
-            registros = 0
-            TratarErro(ex, sql, mostrarErro, gravarErro)
-            Return False
-        End Try
+        Return Rodar(Comando(sql, {}), sql, mostrarErro, gravarErro, registros)
     End Function
 
     ' Consultar for new SQL: the values go in as the parameters @p0, @p1 …
@@ -69,13 +60,18 @@ Public Module classMySQL
 
     ' Executar for new SQL: the values go in as the parameters @p0, @p1 …
     Public Function ExecutarComParametros(sql As String, ParamArray valores() As Object) As Boolean
+        Return Rodar(Comando(sql, valores), sql, True, True, 0)
+    End Function
+
+    Private Function Rodar(cmd As MySqlCommand, sql As String, mostrarErro As Boolean, gravarErro As Boolean, ByRef registros As Double) As Boolean
         Try
-            Using cmd = Comando(sql, valores)
-                cmd.ExecuteNonQuery()
+            Using cmd
+                registros = cmd.ExecuteNonQuery()
             End Using
             Return True
         Catch ex As Exception
-            TratarErro(ex, sql, True, True)
+            registros = 0
+            TratarErro(ex, sql, mostrarErro, gravarErro)
             Return False
         End Try
     End Function

@@ -36,13 +36,6 @@ Public Class Connection
     Public Sub Close()
         Connection.Close()
     End Sub
-
-    ' Runs a statement that returns no rows; RecordsAffected is the count of rows it matched.
-    Public Sub Execute(CommandText As String, ByRef RecordsAffected As Object)
-        Using cmd As New MySqlCommand(CommandText, Connection)
-            RecordsAffected = cmd.ExecuteNonQuery()
-        End Using
-    End Sub
 End Class
 
 Public Class Recordset
