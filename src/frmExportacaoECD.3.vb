@@ -14,12 +14,12 @@ Partial Public Class frmExportacaoECD
 
         dtpAnoRef.Value.AddYears(-1)
 
-        anoAtual = DateTime.Now.Year
-        ' In 2022 this gives 10 + 2022 - 2021 = 11, so "11.00". Only the Case Else branch uses it.
-        Dim ano As Integer = 10 + anoAtual - 2021
-
         ' The reference year defaults to the calendar year before today.
         dtpAnoRef.Value = DateTime.Now.AddYears(-1)
+
+        anoAtual = dtpAnoRef.Value.Year
+        ' For 2022 this gives 10 + 2022 - 2021 = 11, so "11.00". Only the Case Else branch uses it.
+        Dim ano As Integer = 10 + anoAtual - 2021
 
         ' Reference years 2013 to 2020 map to fixed layout versions. Every other year takes its
         ' version from ano.

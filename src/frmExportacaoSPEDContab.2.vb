@@ -430,7 +430,8 @@ Partial Public Class frmExportacaoSPEDContab
 ' Both paths end here: the normal fall-through after the last check, and every GoTo after a
 ' failure. bProibir is still True only if no check fired.
 LocalErro:
-
+        ' The editor shown on a failure takes this form's year and version, as AbrirEditor hands them.
+        If Not bProibir Then AbrirEditor(CStr(frmExportacaoECD.cmbRegistro.SelectedItem))
 
         Return bProibir
     End Function

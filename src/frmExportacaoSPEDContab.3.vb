@@ -35,6 +35,7 @@ Partial Public Class frmExportacaoSPEDContab
         pintQtdlinhasBloco9 = 0
         pErrosI050 = False
         pErrosI051 = False
+        pContasSemReceita = ""
 
         'Verifica se o caminho esta informado
         If InformaCaminhoArquivo() = False Then Return

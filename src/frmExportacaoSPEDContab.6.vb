@@ -23,10 +23,10 @@ Partial Public Class frmExportacaoSPEDContab
         Dim dataRef As Date, strCTAtuaisEscriturador As String = ""
         Dim varG As Double = 0
         Dim numTrimestre As Integer = 1
-        ' Index 1 runs three quarterly passes and every other index runs one pass. Any index other
+        ' Index 1 runs four quarterly passes and every other index runs one pass. Any index other
         ' than 0 still takes the quarterly date branch below.
         If cmbApuracao.SelectedIndex = 1 Then ' Fim-mes
-            numTrimestre = 3
+            numTrimestre = 4
         End If
 
         Call classMySQL.Executar("START TRANSACTION;", True, True, 0)
@@ -42,11 +42,13 @@ Partial Public Class frmExportacaoSPEDContab
                 ' montar a consulta
                 strSQL = "SELECT css.* FROM bmp_s css"
             Else ' Fim-mes
-                ' The quarter end is the start date plus 3*tr+3 months minus one day. For example,
-                ' a start of 01/01/2023 with tr 1 gives 30/06/2023.
-                dataRef = CDate(dtpDataInicial.Text).AddMonths(3 * tr)
+                ' The quarter end is the start date plus 3*tr months minus one day, as I150 and
+                ' M030 count them. For example, a start of 01/01/2023 with tr 1 gives 31/03/2023.
+                dataRef = CDate(dtpDataInicial.Text).AddMonths(3 * (tr - 1))
                 dataRef = dataRef.AddMonths(2)
                 dataRef = dataRef.AddMonths(1).AddDays(-1)
+                ' The balances of the month that closes the quarter.
+                varG = Format(dataRef, "yyyyMM")
 
                 ' montar a consulta
                 If tr = numTrimestre Then ' Ultimo trimestre

@@ -157,10 +157,10 @@ Partial Public Class frmExportacaoSPEDContab
                         ' Amounts are written as magnitudes and the sign goes into the D/C fields.
                         ' Zero and positive values are D, negative values are C.
                         lstrLayout &= "|" & FormatValorSped(IIf(vlrSaldoAntDevedor < 0, vlrSaldoAntDevedor * -1, vlrSaldoAntDevedor))
-                        lstrLayout &= "|" & IIf(vlrDebCred >= 0, "D", "C")
+                        lstrLayout &= "|" & IIf(vlrSaldoAntDevedor >= 0, "D", "C")
                         lstrLayout &= "|" & FormatValorSped(IIf(vlrDebCred < 0, vlrDebCred * -1, vlrDebCred))
 
-                        lstrLayout &= "|" & IIf(vlrSaldoAntDevedor >= 0, "D", "C")
+                        lstrLayout &= "|" & IIf(vlrDebCred >= 0, "D", "C")
                     Else
 
                         lstrLayout = "|J210"
@@ -168,10 +168,10 @@ Partial Public Class frmExportacaoSPEDContab
                         lstrLayout &= "|" & pstrCodContaRef
                         lstrLayout &= "|" & pstrDscContaRef
                         lstrLayout &= "|" & FormatValorSped(IIf(vlrSaldoAntDevedor < 0, vlrSaldoAntDevedor * -1, vlrSaldoAntDevedor))
-                        lstrLayout &= "|" & IIf(vlrDebCred >= 0, "D", "C")
+                        lstrLayout &= "|" & IIf(vlrSaldoAntDevedor >= 0, "D", "C")
                         lstrLayout &= "|" & FormatValorSped(IIf(vlrDebCred < 0, vlrDebCred * -1, vlrDebCred))
 
-                        lstrLayout &= "|" & IIf(vlrSaldoAntDevedor >= 0, "D", "C")
+                        lstrLayout &= "|" & IIf(vlrDebCred >= 0, "D", "C")
                     End If
 
                     ' Adds an empty trailing field before the closing pipe.

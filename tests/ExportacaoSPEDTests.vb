@@ -20,7 +20,8 @@ Public Class ExportacaoSPEDTests
         Next
         classMySQL.Executar("DELETE FROM ctb.plano_contas_referencial")
         classMySQL.Executar("INSERT INTO ctb.plano_contas_referencial (id, descricao, somatorio, tipo, calculo, id_empresa) VALUES " &
-                            "('1', 'ATIVO', 'N', 'BP', '', 1), ('2', 'PASSIVO', 'N', 'BP', '', 1)")
+                            "('1', 'ATIVO', 'N', 'BP', '', 1), ('2', 'PASSIVO', 'N', 'BP', '', 1), ('1', 'CAPITAL SOCIAL', 'N', 'DMPL', '', 1)")
+        classMySQL.Executar("UPDATE ctb.plano_contas SET grupo_dmpl = '1' WHERE conta = '" & Capital & "'")
     End Sub
 
     ' Fills and saves, in the register editor, the registers the file needs.
@@ -56,7 +57,7 @@ Public Class ExportacaoSPEDTests
     End Sub
 
     ' Generates the file of that type for the year from the program's start; its lines.
-    Private Shared Function Gerar(tipo As String, ano As Integer) As String()
+    Private Shared Function Gerar(tipo As String, ano As Integer, Optional apuracao As String = "Anual") As String()
         classMySQL.Executar("DELETE FROM arquivos_ecd")
         Dim pasta = IO.Path.Combine(IO.Path.GetTempPath(), "ctb_sped_" & Guid.NewGuid().ToString("N"))
         IO.Directory.CreateDirectory(pasta)
@@ -66,6 +67,7 @@ Public Class ExportacaoSPEDTests
             Dim sped = Janelas.Padrao(Of frmExportacaoSPEDContab)()
             sped.cbTipoArquivo.SelectedItem = tipo
             sped.dtpAnoRef.Value = New Date(ano, 6, 1)
+            sped.cmbApuracao.SelectedItem = apuracao
             sped.btAjuste.PerformClick()
             SalvarRegistros(Janelas.Padrao(Of frmExportacaoECD)())
             janelas.Mensagens.Clear()
@@ -112,6 +114,23 @@ Public Class ExportacaoSPEDTests
         Assert.Equal(12, linhas.Count(Function(l) RegistroDe(l) = "I150"))
         Assert.Contains("|I155|1111.1.01.01.01.1.001||0,00|D|1000,00|0,00|1000,00|D|", linhas)
         Assert.Contains(linhas, Function(l) l.StartsWith("|I200|") AndAlso l.EndsWith("|1001" & ano & "|1000,00|N||"))
+        Assert.Contains("|J210|1|1|CAPITAL SOCIAL|0,00|D|1000,00|C||", linhas)
+    End Sub
+
+    ' Quarterly: an I350 at each quarter's end, with the result balances of the month that closes it.
+    <Fact>
+    Public Sub QuarterlyFileHasTheResultBalancesOfEachQuarter()
+        Dim ano = Now.Year - 1
+        CriarAnoDeLancamentos(ano)
+        For mes = 1 To 12
+            ExecutarComParametros("INSERT INTO bmp_s (anomes, conta_formatada, grau, tipo_conta, saldo_anterior, credito, saldo_atual) " &
+                                  "VALUES (@p0, '6111.1.01.01.01.1.001', 7, 'A', @p1, 100, @p2)", ano * 100 + mes, 100 - 100 * mes, -100 * mes)
+        Next
+        Dim linhas = Gerar("SPED", ano, "Trimestral")
+        Assert.Equal({"|I350|3103" & ano & "|", "|I355|6111.1.01.01.01.1.001||300,00|C|", "|I350|3006" & ano & "|", "|I355|6111.1.01.01.01.1.001||600,00|C|",
+                      "|I350|3009" & ano & "|", "|I355|6111.1.01.01.01.1.001||900,00|C|", "|I350|3112" & ano & "|", "|I355|6111.1.01.01.01.1.001||1200,00|C|"},
+                     linhas.Where(Function(l) RegistroDe(l).StartsWith("I35")))
+        ContadoresConferem(linhas)
     End Sub
 
     ' FCONT reads the balances and the entries from the integration database.
@@ -138,19 +157,35 @@ Public Class ExportacaoSPEDTests
         ContadoresConferem(linhas)
     End Sub
 
+    ' The editor that a missing register opens saves under the export's year and version, so the
+    ' next Processar writes the file; one more lists each account without a referential once.
     <Fact>
-    Public Sub MissingRequiredRegisterStopsTheGenerationWithItsMessage()
+    Public Sub MissingRequiredRegisterStopsTheGenerationUntilTheEditorItOpenedSavesIt()
+        Dim ano = Now.Year - 2
+        CriarAnoDeLancamentos(ano)
+        classMySQL.Executar("UPDATE ctb.plano_contas SET conta_receita_ecd = '' WHERE conta = '" & Capital & "'")
         classMySQL.Executar("DELETE FROM arquivos_ecd")
-        Using janelas As New Janelas(IO.Path.GetTempPath())
+        Dim pasta = Janelas.PastaTemporaria()
+        Using janelas As New Janelas(pasta)
             janelas.Entrar().SPEDToolStripMenuItem.PerformClick()
             Janelas.Processar()
             Dim sped = Janelas.Padrao(Of frmExportacaoSPEDContab)()
+            sped.dtpAnoRef.Value = New Date(ano, 6, 1)
             sped.btProcessar.PerformClick()
             Assert.Equal({"Registro 0000: Campo Ind. Situação Período é obrigatório."}, janelas.Mensagens)
             Assert.False(sped.Visible)
-            Assert.True(Janelas.Padrao(Of frmExportacaoECD)().Visible)
-            Assert.Equal("0000", Janelas.Padrao(Of frmExportacaoECD)().cmbRegistro.SelectedItem)
+            Dim ecd = Janelas.Padrao(Of frmExportacaoECD)()
+            Assert.True(ecd.Visible)
+            Assert.Equal("0000", ecd.cmbRegistro.SelectedItem)
+            SalvarRegistros(ecd)
+            For Each vez In {1, 2}
+                janelas.Mensagens.Clear()
+                sped.btProcessar.PerformClick()
+                Assert.StartsWith("Fim do processamento.", janelas.Mensagens.Last())
+                Assert.Equal("Registro I051: as contas analíticas abaixo não possuem conta referencial:" & vbCrLf & vbCrLf & Capital & vbCrLf, janelas.Mensagens(0))
+            Next
             Janelas.Padrao(Of frmPrincipal)().Close()
         End Using
+        IO.Directory.Delete(pasta, True)
     End Sub
 End Class
