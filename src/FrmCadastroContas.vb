@@ -39,7 +39,7 @@ Public Class FrmCadastroContas
     End Sub
     Public Sub LocalizarContaContabil(id As Double)
 
-        Dim strSQL As String = "SELECT `conta`, `descricao` FROM `" & strBD_PlanoContas & "`.`plano_contas` WHERE `id_pc_antigo`=" & id
+        Dim strSQL As String = "SELECT `conta`, `descricao` FROM `" & strBD_PlanoContas & "`.`plano_contas` WHERE `id`=" & id
         Dim objRst As New Recordset
 
         ' Clearing first means a lookup that finds nothing leaves the fields empty rather than

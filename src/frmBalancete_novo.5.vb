@@ -287,11 +287,11 @@ Partial Public Class frmBalancete_novo
     End Sub
 
     ''' <summary>
-    ''' id is matched against id_pc_antigo. The fields are cleared first, so a failed lookup leaves
-    ''' them empty and AddConta then refuses to add.
+    ''' id is the account's own id (plano_contas.id). The fields are cleared first, so a failed
+    ''' lookup leaves them empty and AddConta then refuses to add.
     ''' </summary>
     Public Sub LocalizarConta(ByVal id As Double)
-        Dim strSQL As String = "select conta,descricao from `" & strBD_PlanoContas & "`.plano_contas where id_pc_antigo=" & id
+        Dim strSQL As String = "select conta,descricao from `" & strBD_PlanoContas & "`.plano_contas where id=" & id
         Dim rs As New Recordset
 
         txtConta.Text = ""
@@ -317,7 +317,7 @@ Partial Public Class frmBalancete_novo
     End Sub
 
     Public Sub LocalizarContaInicial(ByVal id As Double)
-        Dim strSQL As String = "select conta from `" & strBD_PlanoContas & "`.plano_contas where id_pc_antigo=" & id
+        Dim strSQL As String = "select conta from `" & strBD_PlanoContas & "`.plano_contas where id=" & id
         Dim rs As New Recordset
 
         ' Cleared first, so a lookup with no match leaves the box empty.
@@ -331,7 +331,7 @@ Partial Public Class frmBalancete_novo
     End Sub
 
     Public Sub LocalizarContaFinal(ByVal id As Double)
-        Dim strSQL As String = "select conta from `" & strBD_PlanoContas & "`.plano_contas where id_pc_antigo=" & id
+        Dim strSQL As String = "select conta from `" & strBD_PlanoContas & "`.plano_contas where id=" & id
         Dim rs As New Recordset
 
         ' Cleared first, so a lookup with no match leaves the box empty.

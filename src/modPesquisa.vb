@@ -16,7 +16,7 @@ Module modPesquisa
     ''' <summary>
     ''' Each flag is shown as 'S' when it equals 1 and as 'N' otherwise, which includes NULL.
     ''' </summary>
-    Public p7_planocontas_colunasLista As String() = {"`id_pc_antigo`", "`conta`", "`descricao`", "`grau`", "`tipo`", "IF(regulatoria=1,'S','N')" _
+    Public p7_planocontas_colunasLista As String() = {"`id`", "`conta`", "`descricao`", "`grau`", "`tipo`", "IF(regulatoria=1,'S','N')" _
                                                       , "IF(societaria=1,'S','N')", "IF(fiscal=1,'S','N')", "IF(fiscal2=1,'S','N')"}
     ''' <summary>
     ''' Only these four columns are filter columns, so grau and the S/N flags are listed but not

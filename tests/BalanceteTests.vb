@@ -20,6 +20,11 @@ Public Class BalanceteTests
         Return rpt.DataSource.Rows.Cast(Of DataRow)().Single(Function(r) CStr(r("conta_impressao")) = conta)
     End Function
 
+    ' The accounts (the rows whose first cell is a dotted code) of the workbook written in pasta.
+    Private Shared Function ContasDaPlanilha(pasta As String) As IEnumerable(Of String)
+        Return Janelas.Planilha(pasta).Where(Function(l) l.Length > 0 AndAlso Text.RegularExpressions.Regex.IsMatch(l(0), "^\d+(\.\d+)+$")).Select(Function(l) l(0))
+    End Function
+
     <Fact>
     Public Sub MonthlyPrintHandsTheViewerTheMonthsRowsAndTotals()
         Using janelas As New Janelas()
@@ -130,10 +135,12 @@ Public Class BalanceteTests
         Assert.Equal("1250.00", linhaCaixa.Element("debito").Value)
     End Sub
 
-    ' The account filter, by range and by a list filled through the account search.
+    ' The account filter, by range and by a list filled through the account search or by typing
+    ' the account and Enter: print, export and XML hold just the listed accounts.
     <Fact>
     Public Sub AccountRangeAndListNarrowThePrintedRows()
-        Using janelas As New Janelas()
+        Dim pasta = Janelas.PastaTemporaria()
+        Using janelas As New Janelas(pasta)
             Dim bmp = AbrirBalancete(janelas)
             bmp.chkConta.CheckState = CheckState.Checked
             Assert.True(bmp.grpConta.Enabled)
@@ -156,7 +163,26 @@ Public Class BalanceteTests
             rpt = Janelas.Relatorio()
             Assert.Equal({"1111", "1111.1", "1111.1.01", "1111.1.01.01", "1111.1.01.01.01", "1111.1.01.01.01.1", Caixa},
                          rpt.DataSource.Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("conta_impressao"))).OrderBy(Function(c) c.Length))
+            bmp.btExportar.PerformClick()
+            bmp.btExportarXML.PerformClick()
+            Assert.Equal({Caixa}, ContasDaPlanilha(pasta))
+            Dim xml = XDocument.Load(IO.Directory.GetFiles(pasta, "*.xml").Single())
+            Assert.Equal({Caixa}, xml.Root.Elements("conta").Select(Function(c) c.Element("conta_impressao").Value))
+
+            bmp.lvConta.Items.Clear()
+            bmp.txtConta.Text = Capital
+            GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(bmp.txtConta, {New KeyEventArgs(Keys.Enter)})
+            Assert.Equal("CONTA " & Capital, bmp.txtDescricao.Text)
+            bmp.btADDConta.PerformClick()
+            bmp.btImprimir.PerformClick()
+            Dim impressas = Janelas.Relatorio().DataSource.Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("conta_impressao"))).ToList()
+            Assert.Contains(Capital, impressas)
+            Assert.All(impressas, Sub(c) Assert.StartsWith("2", c))
+            IO.File.Delete(IO.Directory.GetFiles(pasta, "*.xlsx").Single())
+            bmp.btExportar.PerformClick()
+            Assert.Equal({Capital}, ContasDaPlanilha(pasta))
         End Using
+        IO.Directory.Delete(pasta, True)
     End Sub
 
     <Fact>

@@ -75,17 +75,22 @@ Public Class BalanceteV2Tests
         IO.Directory.Delete(pasta, True)
     End Sub
 
-    ' The account filter by range and by a list filled through the account search.
+    ' The account filter by range and by a list, both filled through the account search.
     <Fact>
     Public Sub AccountRangeAndListNarrowThePrint()
         Using janelas As New Janelas()
             Dim rb = Abrir(janelas)
             rb.btProcessar.PerformClick()
             rb.chkConta.CheckState = CheckState.Checked
-            rb.txtContaInicial.Text = "2000.0.00.00.00.0.000"
-            rb.txtContaFinal.Text = "2999.9.99.99.99.9.999"
+            rb.btPesqContaInicial.PerformClick()
+            Janelas.Pesquisar("2000.0.00.00.00.0.000")
+            rb.btPesqContaFinal.PerformClick()
+            Janelas.Pesquisar(Capital)
+            Assert.Equal({"2000.0.00.00.00.0.000", Capital}, {rb.txtContaInicial.Text, rb.txtContaFinal.Text})
             rb.btImprimir.PerformClick()
-            Assert.All(Janelas.Relatorio().DataSource.Rows.Cast(Of DataRow)(), Sub(r) Assert.StartsWith("2", CStr(r("conta_formatada"))))
+            Dim faixa = Janelas.Relatorio().DataSource.Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("conta_formatada"))).ToList()
+            Assert.Contains(Capital, faixa)
+            Assert.All(faixa, Sub(c) Assert.StartsWith("2", c))
 
             rb.rbLista.Checked = True
             rb.btPesqConta.PerformClick()

@@ -73,7 +73,6 @@ Public Class CadastrosTests
                        ({"6105.1.05.01.01.1.001", "6105.1.05.01.01.1.001", "7", "SALÁRIOS"}), ({"6105.4.05.01.01.1.001", "6105.4.05.01.01.1.001", "7", "TRANSFERÊNCIA"})}
             ExecutarComParametros("INSERT INTO ctb.plano_contas (conta, conta_impressao, grau, descricao, tipo, id_empresa) VALUES (@p0, @p1, @p2, @p3, 'S', 1)", c(0), c(1), CInt(c(2)), c(3))
         Next
-        classMySQL.Executar("UPDATE ctb.plano_contas SET id_pc_antigo = id")
         Dim id = Function(conta As String) CStr(Banco.Valor("SELECT id FROM ctb.plano_contas WHERE conta = '" & conta & "'"))
         Using janelas As New Janelas()
             janelas.Entrar().TransfParaAtividadeToolStripMenuItem.PerformClick()

@@ -1,7 +1,8 @@
 Imports CTB.NET
 
 ' The rows the jobs' tests start from: a chart (ctb.plano_contas, company 1) with two analytic
-' accounts and all their parents, and journal entries between them.
+' accounts and all their parents (id_pc_antigo 0, as IncluirContaNovo makes them), and journal
+' entries between them.
 Public Module Dados
     Public Const Caixa As String = "1111.1.01.01.01.1.001"
     Public Const Capital As String = "2411.1.01.01.01.1.001"
@@ -29,7 +30,6 @@ Public Module Dados
                                       conta, ContaImpressao(conta, grau), "CONTA " & conta, grau, If(grau = 7, "A", "S"), If(grau = 7, Left(conta, 1) & ".01", ""), If(grau = 7, Left(conta, 1), ""))
             Next
         Next
-        classMySQL.Executar("UPDATE ctb.plano_contas SET id_pc_antigo = id")
         classMySQL.Executar("DELETE FROM diario_det")
         classMySQL.Executar("DELETE FROM diario")
         For Each tabela In {"saldo", "saldo_bmp", "bmp_r", "bmp_s", "bmp_f", "bmp_2", "tmp_saldo", "tmp_saldo_bmp", "tmp_bmp_saldo"}

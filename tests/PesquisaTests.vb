@@ -32,11 +32,12 @@ Public Class PesquisaTests
 
         pesquisa.Controls.Find("txtPesquisa", True)(0).Text = "CAIXA"
         Assert.Equal(1, lista.Items.Count)
-        Assert.Equal("502", lista.Items(0).Text)
+        Dim id = CStr(Banco.Valor("SELECT id FROM ctb.plano_contas WHERE id_empresa = 77 AND id_pc_antigo = 502"))
+        Assert.Equal(id, lista.Items(0).Text)
 
         lista.Items(0).Selected = True
         pesquisa.GetType().GetMethod("Selecionar", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(pesquisa, Nothing)
-        Assert.Equal(502.0, origem.Recebido)
+        Assert.Equal(CDbl(id), origem.Recebido)
         Assert.False(pesquisa.Visible)
         origem.Close()
     End Sub

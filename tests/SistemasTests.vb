@@ -56,6 +56,7 @@ Public Class SistemasTests
             Mapear(janelas, principal)
             Assert.Equal(3L, CLng(Banco.Valor("SELECT COUNT(*) FROM contabilizacao")))
             Assert.Equal("1.01", Banco.Valor("SELECT conta_sistema FROM contabilizacao WHERE sistema = 'Almox'"))
+            Assert.Equal(Banco.Valor("SELECT id FROM ctb.plano_contas WHERE conta = '" & Caixa & "'"), Banco.Valor("SELECT id_conta_contabilidade FROM contabilizacao WHERE sistema = 'Almox'"))
 
             principal.menuContabilizacaoToolStripMenuItem.PerformClick()
             Janelas.Processar()
