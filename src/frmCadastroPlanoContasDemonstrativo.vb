@@ -435,6 +435,15 @@ Public Class frmCadastroPlanoContasDemonstrativo
         LimparForm(Me)
         If Consultar(strSQL, rst, True, True) Then
             If rst.RecordCount > 0 Then
+                ' The type goes first: checking its option clears the form.
+                ' verifica tipo 
+                If rst.Fields("tipo").Value = "BP" Then
+                    Me.rdoBP.Checked = True
+                ElseIf rst.Fields("tipo").Value = "DMPL" Then
+                    Me.rdoDMPL.Checked = True
+                ElseIf rst.Fields("tipo").Value = "DRE" Then
+                    Me.rdoDRE.Checked = True
+                End If
                 ' carrega controles
                 Me.txtCodigoString.Text = rst.Fields("id").Value.ToString
                 ' A non-empty txtCodigoPrincipal marks a record loaded through this method;
@@ -445,14 +454,6 @@ Public Class frmCadastroPlanoContasDemonstrativo
                 Me.txtCalculo.Text = rst.Fields("calculo").Value.ToString()
                 If rst.Fields("somatorio").Value = "S" Then
                     Me.cmbSomatorio.SelectedItem = "S"
-                End If
-                ' verifica tipo 
-                If rst.Fields("tipo").Value = "BP" Then
-                    Me.rdoBP.Checked = True
-                ElseIf rst.Fields("tipo").Value = "DMPL" Then
-                    Me.rdoDMPL.Checked = True
-                ElseIf rst.Fields("tipo").Value = "DRE" Then
-                    Me.rdoDRE.Checked = True
                 End If
             End If
         End If

@@ -488,6 +488,9 @@ Public Class frmCadastroTransfAtividade
 
         If classMySQL.Executar(strSQL, True, True, 0) = False Then
             pErro = pErro + 1
+        Else
+            ' The form holds the saved row's id, so the next save replaces that row.
+            txtIdTransfAtv.Text = Format(GetLastInsertID(modLocal.strBD_PlanoContas & ".transferencia_atividade"), "00000")
         End If
 
     End Sub

@@ -143,13 +143,13 @@ Partial Public Class frmRelBalancete
 
         'INSERE INFORMACOES EM SALDO BMP
         sSQL = "insert into tmp_saldo_bmp (anomes,id_conta,conta_formatada,conta_impressao, descricao_conta,grau,saldo_anterior,tipo) ("
-        sSQL &= "select anomes,id_conta,conta_formatada,conta_impressao, descricao_conta,grau,saldo_anterior,'" & sTipo & "' from bmp_r where anomes=" & Format(Me.dtpAcumuladoInicial.Value, "yyyyMM")
+        sSQL &= "select anomes,id_conta,conta_formatada,conta_impressao, descricao_conta,grau,saldo_anterior,'" & sTipo & "' from bmp_" & LCase(sTipo) & " where anomes=" & Format(Me.dtpAcumuladoInicial.Value, "yyyyMM")
         sSQL &= ")"
         Executar(sSQL, True, True, 0)
 
         ' anomes is compared as a yyyyMM number, so a range such as 202311 to 202402 crosses the
-        ' year end. Any month-13 rows for that year in bmp_r fall inside it too.
-        sSQL = "select id_conta,sum(debito) debito,sum(credito) credito,conta_formatada,conta_impressao,descricao_conta,grau,saldo_anterior,saldo_atual from bmp_r where anomes>=" & Format(Me.dtpAcumuladoInicial.Value, "yyyyMM") & " and anomes<=" & Format(Me.dtpAcumuladoFinal.Value, "yyyyMM") & ""
+        ' year end. Any month-13 rows for that year in the book's table fall inside it too.
+        sSQL = "select id_conta,sum(debito) debito,sum(credito) credito,conta_formatada,conta_impressao,descricao_conta,grau,saldo_anterior,saldo_atual from bmp_" & LCase(sTipo) & " where anomes>=" & Format(Me.dtpAcumuladoInicial.Value, "yyyyMM") & " and anomes<=" & Format(Me.dtpAcumuladoFinal.Value, "yyyyMM") & ""
         sSQL &= " group by id_conta"
         If Consultar(sSQL, rsTEMP, True, True) Then
             If rsTEMP.RecordCount > 0 Then

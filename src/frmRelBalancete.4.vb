@@ -52,14 +52,14 @@ Partial Public Class frmRelBalancete
 
         'Copia o saldo anterior da pasta anterior para o acumulado
         strConsulta = "insert into tmp_saldo_bmp (anomes,id_conta,conta_formatada,conta_impressao, descricao_conta,grau,saldo_anterior,tipo) ("
-        strConsulta = strConsulta & "select anomes,id_conta,conta_formatada,conta_impressao, descricao_conta,grau,saldo_anterior,'" & strTipo & "' from bmp_r where anomes=" & Format(dtpAcumuladoInicial.Value, "yyyyMM")
+        strConsulta = strConsulta & "select anomes,id_conta,conta_formatada,conta_impressao, descricao_conta,grau,saldo_anterior,'" & strTipo & "' from bmp_" & LCase(strTipo) & " where anomes=" & Format(dtpAcumuladoInicial.Value, "yyyyMM")
         strConsulta = strConsulta & ")"
         ' Only the first month of the range is copied, so its saldo_anterior becomes the opening
         ' balance of the whole period.
         Executar(strConsulta, True, True, 0)
 
         'Busca somatória do debito e credito de cada conta do BMP nas pastas de trabalho do periodo
-        strConsulta = "select id_conta,sum(debito) debito,sum(credito) credito,conta_formatada,conta_impressao,descricao_conta,grau,saldo_anterior,saldo_atual from bmp_r where anomes>=" & Format(dtpAcumuladoInicial.Value, "yyyyMM") & " and anomes<=" & Format(dtpAcumuladoFinal.Value, "yyyyMM") & ""
+        strConsulta = "select id_conta,sum(debito) debito,sum(credito) credito,conta_formatada,conta_impressao,descricao_conta,grau,saldo_anterior,saldo_atual from bmp_" & LCase(strTipo) & " where anomes>=" & Format(dtpAcumuladoInicial.Value, "yyyyMM") & " and anomes<=" & Format(dtpAcumuladoFinal.Value, "yyyyMM") & ""
         ' Returns one row per account with debit and credit summed over every month in the range.
         ' For example, debits of 100 in one month and 50 in the next give 150.
         strConsulta = strConsulta & " group by id_conta"

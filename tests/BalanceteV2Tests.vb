@@ -62,6 +62,17 @@ Public Class BalanceteV2Tests
             rb.btExportar.PerformClick()
             Assert.Equal("1250", Janelas.Planilha(pasta).Single(Function(l) l.Length > 0 AndAlso l(0) = Caixa)(3))
             IO.File.Delete(IO.Directory.GetFiles(pasta).Single())
+            ' The societário book (its entries and the regulatory ones) reads its own table, bmp_s.
+            Lancar(New Date(2026, 1, 15), 400, "S")
+            rb.rbSocietario.Checked = True
+            rb.btProcessar.PerformClick()
+            ProcessarBalancete("S", 202601, rb.pgb, False)
+            rb.btImprimir.PerformClick()
+            Assert.Equal(1650.0, Valor(Janelas.Relatorio().DataSource, Caixa, "debito"))
+            rb.btExportar.PerformClick()
+            Assert.Equal("1650", Janelas.Planilha(pasta).Single(Function(l) l.Length > 0 AndAlso l(0) = Caixa)(3))
+            IO.File.Delete(IO.Directory.GetFiles(pasta).Single())
+            rb.rbRegulatorio.Checked = True
             rb.chkAcumulado.Checked = False
 
             rb.cmbModelo.SelectedIndex = 1

@@ -42,10 +42,13 @@ Public Class CadastrosTests
             Assert.Equal({"Registro(s) gravado(s) com sucesso."}, janelas.Mensagens)
             Assert.Equal("1.01,1.02", Banco.Valor("SELECT calculo FROM ctb.plano_contas_referencial WHERE id = '1'"))
 
+            ' A line of another type than the one checked loads, and checks its own.
             dem.btNovo.PerformClick()
+            dem.rdoDRE.Checked = True
             dem.btLocalizar.PerformClick()
             Janelas.Pesquisar("BANCOS")
             Assert.Equal({"1.02", "BANCOS"}, {dem.txtCodigoString.Text, dem.txtDescricao.Text})
+            Assert.True(dem.rdoBP.Checked)
 
             janelas.Mensagens.Clear()
             dem.btExportar.PerformClick()
@@ -96,8 +99,10 @@ Public Class CadastrosTests
             Janelas.Pesquisar("TRANSFER")
             transf.txtHistorico.Text = "TRANSFERÊNCIA PARA ATIVIDADE"
             janelas.Mensagens.Clear()
+            ' Saved twice: the second save replaces the row the first one saved.
             transf.btSalvar.PerformClick()
-            Assert.Equal({"Registro Salvo!"}, janelas.Mensagens)
+            transf.btSalvar.PerformClick()
+            Assert.Equal({"Registro Salvo!", "Registro Salvo!"}, janelas.Mensagens)
             Assert.Equal("6105.X.05", Banco.Valor("SELECT conta_lancto FROM ctb.transferencia_atv_soma WHERE id_empresa = 1"))
             Assert.Equal(1L, CLng(Banco.Valor("SELECT COUNT(*) FROM ctb.transferencia_atividade WHERE id_empresa = 1 AND descricao_transferencia = 'TRANSFERÊNCIA PARA ATIVIDADE'")))
 

@@ -223,4 +223,19 @@ Public Class PrincipalTests
         End Using
         classMySQL.Executar("DELETE FROM nss.regional WHERE id = 2")
     End Sub
+
+    ' Ajuda > Solicitar Assistência Remota runs the remote-assistance program beside the program.
+    <Fact>
+    Public Sub RemoteAssistanceRunsTheProgramBesideTheExe()
+        Using janelas As New Janelas()
+            janelas.Entrar().MenuAjudaSolicitarAssistenciaRemota.PerformClick()
+            Janelas.Processar(1000)
+            Assert.Empty(janelas.Mensagens)
+            Dim processos = Process.GetProcesses().Where(Function(p) IO.File.Exists("/proc/" & p.Id & "/cmdline") AndAlso
+                                                             IO.File.ReadAllText("/proc/" & p.Id & "/cmdline").Contains("TeamViewerQS_pt-idcjpcn7zq.exe")).ToList()
+            Assert.NotEmpty(processos)
+            processos.ForEach(Sub(p) p.Kill())
+            Janelas.Padrao(Of frmPrincipal)().Close()
+        End Using
+    End Sub
 End Class
