@@ -71,6 +71,8 @@ Partial Public Class frmExportacaoSPEDContab
         frmExportacaoECD.dtpAnoRef.Value = dtpAnoRef.Value
         frmExportacaoECD.txtVersaoArquivo.Text = txtVersaoArquivo.Text
         If Trim(registro) <> "" Then frmExportacaoECD.cmbRegistro.SelectedItem = registro
+        ' The register shown is reloaded under the year and version handed over, as the editor's year handler does.
+        frmExportacaoECD.ConsultaRegistro(CStr(frmExportacaoECD.cmbRegistro.SelectedItem), dtpAnoRef.Value.Year, Trim(txtVersaoArquivo.Text))
     End Sub
 
     ' Lists the analytic accounts that have no referential account (they give no I051 line).

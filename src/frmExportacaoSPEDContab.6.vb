@@ -47,11 +47,13 @@ Partial Public Class frmExportacaoSPEDContab
                 dataRef = CDate(dtpDataInicial.Text).AddMonths(3 * (tr - 1))
                 dataRef = dataRef.AddMonths(2)
                 dataRef = dataRef.AddMonths(1).AddDays(-1)
-                ' The balances of the month that closes the quarter.
+                ' The balances of the month that closes the quarter; the last quarter's are the
+                ' year's before closing (yyyy13), as the annual branch reads them.
                 varG = Format(dataRef, "yyyyMM")
 
                 ' montar a consulta
                 If tr = numTrimestre Then ' Ultimo trimestre
+                    varG = Year(dataRef) & "13"
                     strSQL = "SELECT css.* FROM bmp_s css"
                 Else
                     strSQL = "SELECT css.* FROM bmp_s css"

@@ -22,7 +22,7 @@ Module modPesquisa
     ''' Only these four columns are filter columns, so grau and the S/N flags are listed but not
     ''' filtered.
     ''' </summary>
-    Public p8_planocontas_colunasFiltro As String() = {"`id_pc_antigo`", "`conta`", "`descricao`", "`tipo`"}
+    Public p8_planocontas_colunasFiltro As String() = {"`id`", "`conta`", "`descricao`", "`tipo`"}
 
     Public p6_lote_colunas As String(,) = New String(,) { _
        {"Código", "D"}, _

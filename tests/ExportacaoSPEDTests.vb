@@ -117,20 +117,24 @@ Public Class ExportacaoSPEDTests
         Assert.Contains("|J210|1|1|CAPITAL SOCIAL|0,00|D|1000,00|C||", linhas)
     End Sub
 
-    ' Quarterly: an I350 at each quarter's end, with the result balances of the month that closes it.
+    ' Quarterly: an I350 at each quarter's end, with the result balances of the month that closes it;
+    ' the last quarter's are the year's before the closing entry (yyyy13), as in the annual file.
     <Fact>
     Public Sub QuarterlyFileHasTheResultBalancesOfEachQuarter()
         Dim ano = Now.Year - 1
         CriarAnoDeLancamentos(ano)
-        For mes = 1 To 12
-            ExecutarComParametros("INSERT INTO bmp_s (anomes, conta_formatada, grau, tipo_conta, saldo_anterior, credito, saldo_atual) " &
-                                  "VALUES (@p0, '6111.1.01.01.01.1.001', 7, 'A', @p1, 100, @p2)", ano * 100 + mes, 100 - 100 * mes, -100 * mes)
+        For mes = 1 To 13
+            ExecutarComParametros("INSERT INTO bmp_s (anomes, conta_formatada, grau, tipo_conta, saldo_anterior, debito, credito, saldo_atual) " &
+                                  "VALUES (@p0, '6111.1.01.01.01.1.001', 7, 'A', @p1, @p2, 100, @p3)", ano * 100 + mes, 100 - 100 * Math.Min(mes, 12),
+                                  If(mes = 12, 1200, 0), If(mes = 12, 0, -100 * Math.Min(mes, 12)))
         Next
         Dim linhas = Gerar("SPED", ano, "Trimestral")
         Assert.Equal({"|I350|3103" & ano & "|", "|I355|6111.1.01.01.01.1.001||300,00|C|", "|I350|3006" & ano & "|", "|I355|6111.1.01.01.01.1.001||600,00|C|",
                       "|I350|3009" & ano & "|", "|I355|6111.1.01.01.01.1.001||900,00|C|", "|I350|3112" & ano & "|", "|I355|6111.1.01.01.01.1.001||1200,00|C|"},
                      linhas.Where(Function(l) RegistroDe(l).StartsWith("I35")))
         ContadoresConferem(linhas)
+        Assert.Equal(linhas.Where(Function(l) RegistroDe(l).StartsWith("I35")).Skip(6),
+                     Gerar("SPED", ano).Where(Function(l) RegistroDe(l).StartsWith("I35")))
     End Sub
 
     ' FCONT reads the balances and the entries from the integration database.
@@ -157,8 +161,9 @@ Public Class ExportacaoSPEDTests
         ContadoresConferem(linhas)
     End Sub
 
-    ' The editor that a missing register opens saves under the export's year and version, so the
-    ' next Processar writes the file; one more lists each account without a referential once.
+    ' The editor that a missing register opens shows and saves the export's year and version (not the
+    ' register its Load selected under its own year), so the next Processar writes the file; one more
+    ' lists each account without a referential once.
     <Fact>
     Public Sub MissingRequiredRegisterStopsTheGenerationUntilTheEditorItOpenedSavesIt()
         Dim ano = Now.Year - 2
@@ -170,6 +175,12 @@ Public Class ExportacaoSPEDTests
             janelas.Entrar().SPEDToolStripMenuItem.PerformClick()
             Janelas.Processar()
             Dim sped = Janelas.Padrao(Of frmExportacaoSPEDContab)()
+            sped.btAjuste.PerformClick()
+            SalvarRegistros(Janelas.Padrao(Of frmExportacaoECD)())
+            Janelas.Padrao(Of frmExportacaoECD)().Close()
+            Dim registro0000 = "SELECT CONCAT(versao_arq, layout_arquivo) FROM arquivos_ecd WHERE cod_registro = '0000' AND anoref = "
+            Dim salvoNoAnoSeguinte = Banco.Valor(registro0000 & (ano + 1))
+            janelas.Mensagens.Clear()
             sped.dtpAnoRef.Value = New Date(ano, 6, 1)
             sped.btProcessar.PerformClick()
             Assert.Equal({"Registro 0000: Campo Ind. Situação Período é obrigatório."}, janelas.Mensagens)
@@ -177,7 +188,10 @@ Public Class ExportacaoSPEDTests
             Dim ecd = Janelas.Padrao(Of frmExportacaoECD)()
             Assert.True(ecd.Visible)
             Assert.Equal("0000", ecd.cmbRegistro.SelectedItem)
+            Assert.Equal({ano, "13.00", ""}, {ecd.dtpAnoRef.Value.Year, ecd.txtVersaoArquivo.Text, CStr(ecd.cboIndSitPer_0000.SelectedItem)})
             SalvarRegistros(ecd)
+            Assert.Equal(salvoNoAnoSeguinte, Banco.Valor(registro0000 & (ano + 1)))
+            Assert.StartsWith("13.00", CStr(Banco.Valor(registro0000 & ano)))
             For Each vez In {1, 2}
                 janelas.Mensagens.Clear()
                 sped.btProcessar.PerformClick()

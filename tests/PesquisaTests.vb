@@ -17,8 +17,8 @@ Public Class PesquisaTests
     <Fact>
     Public Sub PickReachesTheOriginMethodWithTheFirstColumnAndTheFilterNarrowsTheList()
         classMySQL.Executar("DELETE FROM ctb.plano_contas WHERE id_empresa = 77")
-        classMySQL.Executar("INSERT INTO ctb.plano_contas (conta, conta_impressao, descricao, grau, tipo, id_empresa, id_pc_antigo) VALUES " &
-                            "('1000.0.00.00.00.0.000', '1', 'ATIVO', 1, 'S', 77, 501), ('1100.0.00.00.00.0.000', '11', 'CAIXA GERAL', 2, 'S', 77, 502)")
+        classMySQL.Executar("INSERT INTO ctb.plano_contas (id, conta, conta_impressao, descricao, grau, tipo, id_empresa, id_pc_antigo) VALUES " &
+                            "(90501, '1000.0.00.00.00.0.000', '1', 'ATIVO', 1, 'S', 77, 90502), (90502, '1100.0.00.00.00.0.000', '11', 'CAIXA GERAL', 2, 'S', 77, 0)")
         CTB.NET.modLocal.strBD_PlanoContas = "ctb"
         CTB.NET.modLocal.intIdEmpresa = 77
         CTB.NET.modLocal.blnPlanoUnico = False
@@ -32,8 +32,11 @@ Public Class PesquisaTests
 
         pesquisa.Controls.Find("txtPesquisa", True)(0).Text = "CAIXA"
         Assert.Equal(1, lista.Items.Count)
-        Dim id = CStr(Banco.Valor("SELECT id FROM ctb.plano_contas WHERE id_empresa = 77 AND id_pc_antigo = 502"))
+        Dim id = "90502"
         Assert.Equal(id, lista.Items(0).Text)
+        ' The code the list shows filters it, and not another account's id_pc_antigo.
+        pesquisa.Controls.Find("txtPesquisa", True)(0).Text = id
+        Assert.Equal({id}, lista.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text))
 
         lista.Items(0).Selected = True
         pesquisa.GetType().GetMethod("Selecionar", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(pesquisa, Nothing)
