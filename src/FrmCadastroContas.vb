@@ -352,10 +352,14 @@ Public Class FrmCadastroContas
 
                 Else
                     MsgBox("Relatório não encontrado.", MsgBoxStyle.Critical, "Ctb.Net")
+                    objRst.Close()
+                    cryRpt.Dispose()
                 End If
 
             Else
                 MsgBox("Não existe informações para geração Do relatório.", MsgBoxStyle.Critical, "Ctb.Net")
+                objRst.Close()
+                cryRpt.Dispose()
             End If
         Else
             MsgBox("Não existe informações para geração Do relatório.", MsgBoxStyle.Critical, "Ctb.Net")
@@ -369,6 +373,9 @@ Public Class FrmCadastroContas
     End Sub
 
     Private Sub cboSistemas_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles cboSistemas.SelectedIndexChanged
+        txtCCSistema.Text = ""
+        txtDescricaoContaSistema.Text = ""
+        txtID_Sistema.Text = ""
         carregarTipos()
     End Sub
 

@@ -6,6 +6,7 @@ Imports System.Windows.Forms
 
 Namespace CrystalDecisions.CrystalReports.Engine
     Public Class ReportDocument
+        Inherits System.ComponentModel.Component
         Public ReadOnly Property FileName As String = ""
         ' The rows handed to SetDataSource, copied when they are handed (a recordset moves on).
         Public ReadOnly Property DataSource As DataTable
