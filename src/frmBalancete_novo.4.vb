@@ -295,6 +295,9 @@ Partial Public Class frmBalancete_novo
         If rbSocietario.Checked Then
             tipoBMP += "SOCIETÁRIO "
         End If
+        If rbFiscal2.Checked Then
+            tipoBMP += "FISCAL 2 "
+        End If
 
         tipoBMP += "MENSAL ANALÍTICO - " & Format(dtpMesAno.Value, "MM/yyyy")
         Dim excel As New GemBox.Spreadsheet.ExcelFile
