@@ -306,7 +306,7 @@ Partial Public Class frmBalancete_novo
                 txtDescricao.Text = Trim(rs.Fields("descricao").Value.ToString)
 
                 For Each li As ListViewItem In lvConta.Items
-                    If CDbl(li.SubItems(0).Text) = CDbl(txtConta.Text) Then
+                    If CDbl(li.SubItems(0).Text) = id Then
                         li.Remove()
                     End If
                 Next
@@ -374,6 +374,8 @@ Partial Public Class frmBalancete_novo
 
             txtConta.TextMaskFormat = MaskFormat.IncludePromptAndLiterals
             LocalizarConta(getIDConta(txtConta.Text, True))
+        Else
+            txtConta.TextMaskFormat = MaskFormat.IncludePromptAndLiterals
         End If
     End Sub
 
