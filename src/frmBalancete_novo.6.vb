@@ -12,9 +12,9 @@ Partial Public Class frmBalancete_novo
         Dim strSQL As String = ""
         Dim nome_arq As String = ""
         Dim strLocal As String = ""
-        fbd.ShowDialog(Me)
+        If fbd.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
         strLocal = fbd.SelectedPath
-        ' SelectedPath stays empty when the dialog is cancelled without a choice, so the export
+        ' SelectedPath stays empty when no folder was chosen, so the export
         ' stops here.
         If strLocal.Length <= 0 Then
             MsgBox("Selecione o local onde será salvo o arquivo antes de continuar.", MsgBoxStyle.Exclamation, "Atenção!")
@@ -132,6 +132,12 @@ Partial Public Class frmBalancete_novo
         ' Levels 1 to 6 are appended with a trailing comma and level 7 without one. The comma is
         ' trimmed when level 7 is unchecked: 1 and 3 give "1,3," and then "1,3".
         If Strings.Right(sFiltro_Grau, 1) = "," Then sFiltro_Grau = Strings.Left(sFiltro_Grau, sFiltro_Grau.Length - 1)
+
+        If Strings.Right(sFiltro_Grau, 1) = "(" Then
+            frm.Close()
+            MsgBox("Selecione ao menos um grau antes de continuar.", MsgBoxStyle.Exclamation, "Atenção!")
+            Exit Sub
+        End If
 
         sFiltro_Grau = sFiltro_Grau & ")"
 
@@ -316,6 +322,7 @@ Partial Public Class frmBalancete_novo
 
                 rsTMP.MoveNext()
             End While
+            rsTMP.Close()
 
             ' The totals row sits directly below the last account and fills only the debit and
             ' credit columns.
@@ -328,10 +335,13 @@ Partial Public Class frmBalancete_novo
             ef.Worksheets.Item(0).Cells.Item("F" & CStr(rowItem)).Style.Font.Weight = 700
             ef.Worksheets.Item(0).Cells.Item("F" & CStr(rowItem)).Value = d2
             ef.Worksheets.Item(0).Cells.Item("F" & CStr(rowItem)).Style.NumberFormat = "#,##0.00"
+        Else
+            frm.Close()
+            MsgBox("Erro ao exportar o arquivo " & strLocal & ".", MsgBoxStyle.Exclamation, "Atenção")
+            Exit Sub
         End If
 
-        ' The wait form closes before saving. If the query fails, the workbook is still saved with
-        ' only the title and header rows.
+        ' The wait form closes before saving.
         frm.Close()
 
         Try
