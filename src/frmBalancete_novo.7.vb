@@ -18,8 +18,8 @@ Partial Public Class frmBalancete_novo
         Dim strArquivo As String = ""
         Dim fAguarde As Apoio.UI.frmAguarde
 
-        ' The dialog result is not checked, so only an empty path stops the export.
-        fbd.ShowDialog(Me)
+        ' A cancelled dialog or an empty path stops the export.
+        If fbd.ShowDialog(Me) <> System.Windows.Forms.DialogResult.OK Then Exit Sub
         strArquivo = fbd.SelectedPath
 
         If strArquivo.Length = 0 Then
@@ -132,6 +132,12 @@ Partial Public Class frmBalancete_novo
                 ' below, e.g. "1,2,3," becomes "1,2,3".
                 strWhereB = strWhereB & "7"
                 intPulaLinhaExcell = 7
+            End If
+
+            If Strings.Right(strWhereB, 1) = "(" Then
+                MsgBox("Selecione ao menos um grau antes de continuar.", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "Atenção!")
+                fAguarde.Close()
+                Exit Sub
             End If
 
             If Strings.Right(strWhereB, 1) = "," Then
@@ -354,6 +360,8 @@ Partial Public Class frmBalancete_novo
 
                     rsAcumulado.MoveNext()
                 Loop
+
+                rsAcumulado.Close()
 
                 ' The totals go one row below the last account row, in the debit and credit
                 ' columns only.
