@@ -196,6 +196,7 @@ Partial Public Class frmBalancete_novo
 
                     objRs.MoveNext()
                 End While
+                objRs.Close()
                 ' The totals go one row below the last account, in the debit and credit columns
                 ' only.
                 contador += 1
@@ -210,6 +211,7 @@ Partial Public Class frmBalancete_novo
             Else
                 ' The wait form is closed before the fallback because this path returns without
                 ' reaching the close below.
+                objRs.Close()
                 se.Close()
                 ExportarAntigo(caminho_planilha)
                 Exit Sub
