@@ -55,7 +55,7 @@ Partial Public Class frmBalancete_novo
         'Criar Arquivo Excel
 
         Dim ef As New ExcelFile
-        ef.Worksheets.Add("ANO_" & Format(dtpMesAno.Value, "yyyy"))
+        ef.Worksheets.Add("ANO_" & Format(dtpAnualInicio.Value, "yyyy"))
 
         ef.Worksheets.Item(0).Cells.GetSubrange("A1", "Q1").Merged = True
         ef.Worksheets.Item(0).Cells.GetSubrange("A2", "Q2").Merged = True
