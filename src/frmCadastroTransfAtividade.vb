@@ -17,6 +17,9 @@ Public Class frmCadastroTransfAtividade
         Me.LimparContaCredito()
 
         txtHistorico.Text = ""
+
+        ' Starting over also drops the loaded setup id, so a later save does not delete that row.
+        txtIdTransfAtv.Text = ""
     End Sub
 
 #Region "Limpar Contas"
@@ -48,10 +51,6 @@ Public Class frmCadastroTransfAtividade
         txtDescrContaLancto.Text = ""
         txtGrauContaLancto.Text = ""
         txtConfigContaLancto.Text = ""
-
-        ' Clearing the posting account also drops the loaded setup id. A later save then inserts a
-        ' new detail row instead of deleting the loaded one.
-        txtIdTransfAtv.Text = ""
     End Sub
 
 #End Region
@@ -153,6 +152,7 @@ Public Class frmCadastroTransfAtividade
                     rsPesq.Close()
                 End If
 
+                rs.Close()
             Else
                 'caso não esteja configurada, cairá no modo de criar uma nova configuração, portanto, carrega o necessário
                 Call Me.LocalizarConta(id, txtIdContaAdm, txtContaAdm, txtContaAdmImpressao, txtGrauContaAdm, txtDescrContaAdm)
@@ -179,6 +179,7 @@ Public Class frmCadastroTransfAtividade
                     BuscaNomeConta = rs.Fields(0).Value
                 End If
             End If
+            rs.Close()
         End If
     End Function
 
@@ -357,6 +358,7 @@ Public Class frmCadastroTransfAtividade
                 ' A posting account that is already configured loads its whole setup through the
                 ' soma account. This replaces what the user typed, and the rest of this method is
                 ' skipped.
+                rs.Close()
                 Call Me.PesquisarContaSoma(idSoma)
                 Exit Sub
             Else
