@@ -47,14 +47,14 @@ Partial Public Class frmExportacaoECD
 
             If classMySQL.Consultar(SQLEmp, rst, True, True) Then
                 If rst.RecordCount > 0 Then
-                    txtNomeContador_0000.Text = IIf(IsDBNull(rst("razao_social").Value), "", Trim(rst("razao_social").Value))
+                    txtNomeContador_0000.Text = If(IsDBNull(rst("razao_social").Value), "", Trim(rst("razao_social").Value))
                     ' The company CNPJ is used only when the box is blank once the mask characters
                     ' _ - / . are stripped; a CNPJ already entered is kept.
-                    txtCNPJContador_0000.Text = IIf(Trim(txtCNPJContador_0000.Text.Replace("_", "").Replace("-", "").Replace("/", "").Replace(".", "")) = "" And IsDBNull(rst("cnpj").Value) = False, Trim(rst("cnpj").Value), Trim(txtCNPJContador_0000.Text))
-                    cboUF_0000.SelectedItem = IIf(IsDBNull(rst("uf").Value), "", Trim(rst("uf").Value))
-                    txtIE_0000.Text = IIf(IsDBNull(rst("inscricao_estadual").Value), "", Trim(rst("inscricao_estadual").Value))
-                    txtCodMunicip_0000.Text = IIf(IsDBNull(rst("cod_cidade").Value), "", Trim(rst("cod_cidade").Value))
-                    txtInscMunicip_0000.Text = IIf(IsDBNull(rst("inscricao_municipal").Value), "", Trim(rst("inscricao_municipal").Value))
+                    txtCNPJContador_0000.Text = If(Trim(txtCNPJContador_0000.Text.Replace("_", "").Replace("-", "").Replace("/", "").Replace(".", "")) = "" And IsDBNull(rst("cnpj").Value) = False, Trim(rst("cnpj").Value), Trim(txtCNPJContador_0000.Text))
+                    cboUF_0000.SelectedItem = If(IsDBNull(rst("uf").Value), "", Trim(rst("uf").Value))
+                    txtIE_0000.Text = If(IsDBNull(rst("inscricao_estadual").Value), "", Trim(rst("inscricao_estadual").Value))
+                    txtCodMunicip_0000.Text = If(IsDBNull(rst("cod_cidade").Value), "", Trim(rst("cod_cidade").Value))
+                    txtInscMunicip_0000.Text = If(IsDBNull(rst("inscricao_municipal").Value), "", Trim(rst("inscricao_municipal").Value))
 
                 End If
             End If
@@ -520,6 +520,8 @@ Partial Public Class frmExportacaoECD
                 Else
                     txtNomeSignatario_J932.Text = ""
                     txtCpfCnpj_J932.Text = ""
+                    txtQualificacao_J932.Text = ""
+                    txtCodQualifAssinante_J932.Text = ""
                     txtNumInscrCRC_J932.Text = ""
                     txtEmail_J932.Text = ""
                     txtTelefone_J932.Text = IIf(Trim(txtTelefone_J932.Text) = "", "", Trim(txtTelefone_J932.Text))
