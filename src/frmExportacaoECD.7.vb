@@ -99,14 +99,16 @@ Partial Public Class frmExportacaoECD
                     sSQL = sSQL & " AND versao_arq = '" & EscapaSQL(pVersaoArquivo) & "' "
                     sSQL = sSQL & " AND id_usuario = '" & classPrincipal.usuario.id & "' "
 
-                    ' With no signatory selected, this update is not narrowed by Id and changes
-                    ' every row with this code, year, version and user.
+                    ' With no signatory selected, this update is narrowed by layout, as in the
+                    ' lookup above, so only rows with an identical layout are refreshed.
                     If pCodRegistro = "J930" And Trim(cboNomeSignatario_J930.SelectedItem) <> "" Then
                         sNomeSignatario = cboNomeSignatario_J930.SelectedItem
                         sSQL = sSQL & "AND Id = '" & EscapaSQL(Trim(sNomeSignatario.Substring(0, sNomeSignatario.IndexOf("-")))) & "'"
                     ElseIf pCodRegistro = "J932" And Trim(cboNomeSignatario_J932.SelectedItem) <> "" Then
                         sNomeSignatario = cboNomeSignatario_J932.SelectedItem
                         sSQL = sSQL & "AND Id = '" & EscapaSQL(Trim(sNomeSignatario.Substring(0, sNomeSignatario.IndexOf("-")))) & "'"
+                    Else
+                        sSQL = sSQL & " AND layout_arquivo = '" & EscapaSQL(Trim(pLayoutArquivo)) & "' "
                     End If
 
                     classMySQL.Executar(sSQL, True, True, 0)
