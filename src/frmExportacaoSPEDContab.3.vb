@@ -97,7 +97,7 @@ Partial Public Class frmExportacaoSPEDContab
         'Nome empresarial 008
         lstrLayout &= "|" & IIf(String.IsNullOrEmpty(frmExportacaoECD.txtNomeContador_0000.Text), BuscarDadosEmpresa("razao_social"), Trim(frmExportacaoECD.txtNomeContador_0000.Text))
         'CNPJ 009
-        lstrLayout &= "|" & IIf(String.IsNullOrEmpty(classPrincipal.RetirarCaracter(Trim(frmExportacaoECD.txtCNPJContador_0000.Text), "/.-")), "", (classPrincipal.RetirarCaracter(Trim(frmExportacaoECD.txtCNPJContador_0000.Text), "/.-")))
+        lstrLayout &= "|" & IIf(String.IsNullOrEmpty(classPrincipal.RetirarCaracter(Trim(frmExportacaoECD.txtCNPJContador_0000.Text), "/.-")), classPrincipal.RetirarCaracter(BuscarDadosEmpresa("cnpj"), "/.-"), (classPrincipal.RetirarCaracter(Trim(frmExportacaoECD.txtCNPJContador_0000.Text), "/.-")))
         'UF 010
         lstrLayout &= "|" & IIf(String.IsNullOrEmpty(frmExportacaoECD.cboUF_0000.SelectedItem), BuscarDadosEmpresa("uf"), Trim(frmExportacaoECD.cboUF_0000.SelectedItem))
         'IE 011
