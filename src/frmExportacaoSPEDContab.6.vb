@@ -73,7 +73,7 @@ Partial Public Class frmExportacaoSPEDContab
                 Call AdicionaLinhaRegistro("I350")
                 arquivo.WriteLine(lstrLayout)
                 pintQtdlinhasBlocoI += 1
-                pstrMsgImportacao = "(I350: Saldo das Contas de Resultado Antes do Encerramento)" & IIf(cmbApuracao.SelectedIndex = 1, " Trimestre: " & numTrimestre, "")
+                pstrMsgImportacao = "(I350: Saldo das Contas de Resultado Antes do Encerramento)" & IIf(cmbApuracao.SelectedIndex = 1, " Trimestre: " & tr, "")
                 Call AtualizarBarraProg(0, rst_contasEsc.RecordCount)
                 While Not rst_contasEsc.EOF
                     decSaldoAtualEscriturador = classPrincipal.ValidarCampo(rst_contasEsc.Fields("saldo_atual"), "")
