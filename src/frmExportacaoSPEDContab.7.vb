@@ -17,6 +17,7 @@ Partial Public Class frmExportacaoSPEDContab
         Dim lblnCriarRegistroJ005 As Boolean = True
         Dim ldblSaldoAnterior As Double
         Dim lintNumeroParent As Integer = 0
+        Dim lstrParentNivel3 As String = ""
 
         If pTipoArquivo = "SPED" Then
 
@@ -109,6 +110,8 @@ Partial Public Class frmExportacaoSPEDContab
 
                     End If
 
+                    If lstrNivelSped = "3|" Then lstrParentNivel3 = lstrCod
+
                     ' Buscando os valores
                     lstrSQL = "SELECT grupo_bp, SUM(saldo_atual) AS saldo_grupo "
                     lstrSQL = lstrSQL & "FROM bmp_s S, `" & strBD_PlanoContas & "`.plano_contas C "
@@ -161,6 +164,8 @@ Partial Public Class frmExportacaoSPEDContab
 
                         If lintNumeroParent = 2 Then
                             lstrParentCod = Mid(lstrCod, 1, 1) & ".0.00.0"
+                        ElseIf lintNumeroParent = 4 Then
+                            lstrParentCod = lstrParentNivel3
                         ElseIf lintNumeroParent > 2 Then
                             lstrParentCod = Mid(lstrCod, 1, 3) & ".00.0"
                         Else
@@ -293,8 +298,16 @@ Partial Public Class frmExportacaoSPEDContab
                     Else
 
                         ' The prior year is taken from the final date minus one year. For example,
-                        ' 2023 gives "202213". The lookup uses only this row's own code.
-                        ldblSaldoAnterior = Me.GetSaldoDreExercicioAnterior(lstrCod, Format(Me.dtpDataFinal.Value.AddYears(-1), "yyyy") & "13")
+                        ' 2023 gives "202213". Summation rows add up the prior balances of their
+                        ' component groups; other rows use their own code.
+                        If lstrSomat = "S" And lstrGruposCalc <> "" Then
+                            ldblSaldoAnterior = 0
+                            For Each lstrGrupoCalc As String In Split(lstrGruposCalc, ",")
+                                ldblSaldoAnterior += Me.GetSaldoDreExercicioAnterior(lstrGrupoCalc, Format(Me.dtpDataFinal.Value.AddYears(-1), "yyyy") & "13")
+                            Next
+                        Else
+                            ldblSaldoAnterior = Me.GetSaldoDreExercicioAnterior(lstrCod, Format(Me.dtpDataFinal.Value.AddYears(-1), "yyyy") & "13")
+                        End If
 
                         ' The sequence number increases only for rows that are actually written,
                         ' so it has no gaps.
@@ -416,8 +429,11 @@ Partial Public Class frmExportacaoSPEDContab
             If lrecSaldos.RecordCount > 0 Then
                 ' GROUP BY on a single group yields at most one row, so the first row is the whole
                 ' sum.
-                Return lrecSaldos.Fields("saldo_grupo").Value
+                Dim ldblSaldo As Double = lrecSaldos.Fields("saldo_grupo").Value
+                lrecSaldos.Close()
+                Return ldblSaldo
             End If
+            lrecSaldos.Close()
         End If
 
         Return 0
