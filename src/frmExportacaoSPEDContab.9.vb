@@ -13,7 +13,7 @@ Partial Public Class frmExportacaoSPEDContab
     Private Function RegistroJ930() As String
         ' The combo text is split on ":" and only the part after the first colon is sent, so
         ' "A:B:C" gives "B". An item without a colon sends an empty description.
-        Dim codigoQualifAssinante() As String = CStr(frmExportacaoECD.cboQualificacao_J930.SelectedItem).Split(":")
+        Dim codigoQualifAssinante() As String = (CStr(frmExportacaoECD.cboQualificacao_J930.SelectedItem) & "").Split(":")
         Dim codQualifAssinante As String = If(codigoQualifAssinante.Length > 1, codigoQualifAssinante(1), "")
 
         ' Code 900 selects the accountant record. Any other code, including a blank one, writes
@@ -96,7 +96,7 @@ Partial Public Class frmExportacaoSPEDContab
             pintQtdlinhasBlocoJ += 1
         Else
             ' This recomputes the same split as before from the same combo.
-            codigoQualifAssinante = CStr(frmExportacaoECD.cboQualificacao_J930.SelectedItem).Split(":")
+            codigoQualifAssinante = (CStr(frmExportacaoECD.cboQualificacao_J930.SelectedItem) & "").Split(":")
             codQualifAssinante = If(codigoQualifAssinante.Length > 1, codigoQualifAssinante(1), "")
 
             lstrLayout = "|J930"
@@ -135,6 +135,11 @@ Partial Public Class frmExportacaoSPEDContab
                     lstrLayout += "|" & Format(dtpValidadeCRC.Value, "ddMMyyyy")
                     lstrLayout += "|N|"
                 ElseIf pVersaoArquivo = "6.00" Then
+                    lstrLayout += "|" & RetirarCaracter(BuscarDadosEmpresa("fone"), "()-. ")
+                    lstrLayout += "|" + BuscarDadosEmpresa("uf")
+                    lstrLayout += "|" + BuscarDadosEmpresa("uf") & "/" & Format(dtpDataFinal.Value, "yyyy") & "/" & txtNrControle.Text
+                    lstrLayout += "|" & Format(dtpValidadeCRC.Value, "ddMMyyyy")
+                    lstrLayout += "|N|"
                 ElseIf pVersaoArquivo = "7.00" Then
                     lstrLayout += "|" & Trim(txtFone.Text)
                     lstrLayout += "|"
