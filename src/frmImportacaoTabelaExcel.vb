@@ -61,6 +61,7 @@ Public Class frmImportacaoTabelaExcel
                 Loop
 
             End If
+            rs.Close()
         End If
 
         If cmbTabela.Items.Count > 0 Then
@@ -71,7 +72,7 @@ Public Class frmImportacaoTabelaExcel
 
 
     Private Sub cmbBD_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbBD.SelectedIndexChanged
-        If cmbBD.SelectedIndex > 0 Then
+        If cmbBD.SelectedIndex >= 0 Then
             CarregarTabela()
         End If
     End Sub
@@ -129,6 +130,7 @@ Public Class frmImportacaoTabelaExcel
         Dim var_nome_coluna As String = ""
         Dim var_valor_coluna As String = ""
         Dim sinal_coluna As String = """"
+        Dim aintColExcluida As Integer = -1
 
         ' All three inputs are required; otherwise the import returns without a message.
         If txtNomeArqImportacao.Text = "" Or cmbTabela.Text = "" Or cmbBD.Text = "" Then
@@ -156,6 +158,7 @@ Public Class frmImportacaoTabelaExcel
         Dim ws As Object
         Dim rw As Object
         For Each ws In excel.Worksheets
+            pgb.Value = 0
             pgb.Maximum = ws.Rows.count
             For Each rw In ws.Rows
                 ' The import runs on the UI thread. DoEvents lets the progress bar repaint between
@@ -173,10 +176,10 @@ Public Class frmImportacaoTabelaExcel
                         End If
 
                         ' Each data cell is matched to a column by position: the Nth cell takes
-                        ' the Nth name stored from the header row.
-                        sqlCols = "SELECT * FROM tmp_colunas_importacao LIMIT " & contCol & ", 1"
+                        ' the name stored for the Nth header cell.
+                        sqlCols = "SELECT * FROM tmp_colunas_importacao LIMIT " & If(aintColExcluida >= 0 AndAlso contCol > aintColExcluida, contCol - 1, contCol) & ", 1"
                         'Consultar colunas inserindo no sql
-                        If classMySQL.Consultar(sqlCols, rsCols) Then
+                        If contCol <> aintColExcluida AndAlso classMySQL.Consultar(sqlCols, rsCols) Then
                             If rsCols.RecordCount > 0 Then
                                 var_nome_coluna = rsCols.Fields("coluna").Value
 
@@ -247,6 +250,8 @@ Public Class frmImportacaoTabelaExcel
                             astrSQL = "INSERT INTO tmp_colunas_importacao SET coluna = """ + EscaparTexto(Trim(Cell.Value)) + """"
 
                             classMySQL.Executar(astrSQL, True, True, aintControl)
+                        Else
+                            aintColExcluida = contCol
                         End If
 
                         contCol += 1
@@ -259,7 +264,7 @@ Public Class frmImportacaoTabelaExcel
 
                 ' Only data rows run an INSERT; the header row only fills the list of column
                 ' names.
-                If aintCont > 0 And avarControlEscrituracao = True Then
+                If aintCont > 0 And avarControlEscrituracao = True And contCol > 0 Then
                     If classPrincipal.usuario.nome = "admin" Or classPrincipal.usuario.nome = "suporte" Then
                     End If
 
