@@ -219,7 +219,7 @@ Public Class frmPrincipal
         ' Atualiza Estrutura Padrão dos Menus do Sistema.
         Dim novaVersao As String = Application.ProductVersion
         Dim versaoAntiga = GetConfig("sistema.versaoExecutavel", "0.0.0.0", "", "")
-        If novaVersao > versaoAntiga Then
+        If New Version(novaVersao) > New Version(CStr(versaoAntiga)) Then
             Dim f4 As Apoio.UI.frmAguarde = New Apoio.UI.frmAguarde("Atualizando estrutura padrão dos menus do sistema...")
             f4.Show(Me)
             SetConfig("sistema.versaoExecutavel", "String", novaVersao, "0.0.0.0", "", 0, "", "")
