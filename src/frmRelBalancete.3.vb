@@ -203,6 +203,9 @@ Partial Public Class frmRelBalancete
         If Microsoft.VisualBasic.Right(strWhereGrau, 1) = "," Then
             strWhereGrau = Microsoft.VisualBasic.Left(strWhereGrau, strWhereGrau.Length - 1)
         End If
+        If Microsoft.VisualBasic.Right(strWhereGrau, 1) = "(" Then
+            strWhereGrau &= "NULL"
+        End If
         strWhereGrau &= ")"
 
         If chkConta.Checked = True Then
