@@ -37,7 +37,7 @@ Partial Public Class frmRelBalancete
                 txtCodigoConta.Text = Format(id, "00000")
                 txtDescricao.Text = Trim(rst!descricao.Value.ToString)
                 For Each itm In lvConta.Items
-                    If CDbl(itm.SubItems(0).Text) = CDbl(txtConta.Text) Then
+                    If itm.SubItems(0).Text = txtCodigoConta.Text Then
                         itm.Remove()
                     End If
                 Next
