@@ -26,7 +26,7 @@ Public Class frmRelSaldo
         Dim strSQL As String = ""
         Dim rdoTemp As New ADODB.Recordset
         Dim dtFim As DateTime
-        dtFim = dtFim.AddMonths(1).AddDays(-1)
+        dtFim = New DateTime(dtpData.Value.Year, dtpData.Value.Month, 1).AddMonths(1).AddDays(-1)
 
         Dim Bd_almox As String = ""
 
