@@ -58,7 +58,11 @@ Public Class frmRelTransferenciaAtividades
         strSQL += "    MID(`conta_formatada`, 8, 2) = '05', 'Pessoal', IF( "
         strSQL += "      MID(`conta_formatada`, 8, 2) = '08', 'Serv. Terceiros', '' "
         strSQL += "    ) "
-        strSQL += "  ) AS `atividade`, LEFT(`conta_formatada`, 9) AS `conta`, ROUND(SUM(`valor`), 2) AS `total` "
+        strSQL += "  ) AS `atividade`, LEFT(`conta_formatada`, 9) AS `conta`, ROUND(SUM(`valor`), 2) AS `total`, "
+        strSQL += "  ROUND(SUM(IF(MID(`conta_formatada`, 6, 1) = 1, `valor`, 0)), 2) AS `total_geracao`, "
+        strSQL += "  ROUND(SUM(IF(MID(`conta_formatada`, 6, 1) = 2, `valor`, 0)), 2) AS `total_transmissao`, "
+        strSQL += "  ROUND(SUM(IF(MID(`conta_formatada`, 6, 1) = 3, `valor`, 0)), 2) AS `total_distribuicao`, "
+        strSQL += "  ROUND(SUM(IF(MID(`conta_formatada`, 6, 1) = 5, `valor`, 0)), 2) AS `total_comercializacao` "
         strSQL += "FROM "
         strSQL += "  `diario` `d`, `diario_det` `dd` "
         strSQL += "WHERE `d`.`id` = `dd`.`id_diario` "
@@ -69,26 +73,18 @@ Public Class frmRelTransferenciaAtividades
         strSQL += "  AND LEFT(`conta_formatada`, 4) = '6105' "
         strSQL += "  AND MID(`conta_formatada`, 6, 1) <> '4' "
         strSQL += "  AND MID(`conta_formatada`, 8, 2) IN ('05', '08') "
-        ' This yields one row per business line and activity pair, so the same activity gets one
-        ' inserted record for each business line.
-        strSQL += "GROUP BY LEFT(`conta_formatada`, 4), MID(`conta_formatada`, 6, 1), MID(`conta_formatada`, 8, 2) "
+        ' This yields one row per activity, with the amount of each business line in its own column.
+        strSQL += "GROUP BY LEFT(`conta_formatada`, 4), MID(`conta_formatada`, 8, 2) "
         If Consultar(strSQL, rsMeses) Then
             Do While Not rsMeses.EOF
 
                 strSQL = "INSERT INTO `rel_trans_atividades` SET "
                 strSQL += "`atividade` = '" & rsMeses.Fields("atividade").Value.ToString & "', "
-                ' Only the value column for this row's business line is set. A row whose sixth
-                ' digit is not 1, 2, 3 or 5 sets none of them and carries only valor_total.
-                Select Case rsMeses.Fields("negocio").Value.ToString
-                    Case "Geração"
-                        strSQL += "`valor_geracao` = " & SetDoubleMySql(rsMeses.Fields("total").Value) & ", "
-                    Case "Transmissão"
-                        strSQL += "`valor_transmissao` = " & SetDoubleMySql(rsMeses.Fields("total").Value) & ", "
-                    Case "Distribuição"
-                        strSQL += "`valor_distribuicao` = " & SetDoubleMySql(rsMeses.Fields("total").Value) & ", "
-                    Case "Comercialização"
-                        strSQL += "`valor_comercializacao` = " & SetDoubleMySql(rsMeses.Fields("total").Value) & ", "
-                End Select
+                ' The value column of each business line is set from its own sum for this activity.
+                strSQL += "`valor_geracao` = " & SetDoubleMySql(rsMeses.Fields("total_geracao").Value) & ", "
+                strSQL += "`valor_transmissao` = " & SetDoubleMySql(rsMeses.Fields("total_transmissao").Value) & ", "
+                strSQL += "`valor_distribuicao` = " & SetDoubleMySql(rsMeses.Fields("total_distribuicao").Value) & ", "
+                strSQL += "`valor_comercializacao` = " & SetDoubleMySql(rsMeses.Fields("total_comercializacao").Value) & ", "
                 strSQL += "`valor_total` = " & SetDoubleMySql(rsMeses.Fields("total").Value) & ", "
                 strSQL += "`id_usuario` = " & usuario.id & " "
                 Executar(strSQL)
@@ -97,6 +93,7 @@ Public Class frmRelTransferenciaAtividades
 
             Loop
         End If
+        If rsMeses.State = ObjectStateEnum.adStateOpen Then rsMeses.Close()
 
         ' MySQL applies these SET assignments left to right, so each percentage divides by the
         ' valor_total just recomputed, and percentual_total adds the new percentages. For example,
@@ -125,6 +122,8 @@ Public Class frmRelTransferenciaAtividades
                 Catch ex As Exception
                     ' A missing report file ends the print without showing anything.
                     MsgBox("O arquivo """"relTransferenciaAtividades.rpt"""" não foi localizado na pasta de relatórios! ", MsgBoxStyle.Critical)
+                    rsTemp.Close()
+                    cryRpt.Dispose()
                     Exit Sub
                 End Try
 
@@ -138,9 +137,13 @@ Public Class frmRelTransferenciaAtividades
 
             Else
                 MsgBox("Sem registros para imprimir!", vbExclamation)
+                rsTemp.Close()
+                cryRpt.Dispose()
             End If
         Else
             MsgBox("Ocorreu um erro ao imprimir o documento!", vbCritical)
+            If rsTemp.State = ObjectStateEnum.adStateOpen Then rsTemp.Close()
+            cryRpt.Dispose()
         End If
 
     End Sub
