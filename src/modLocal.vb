@@ -374,17 +374,13 @@ Module modLocal
         If Not classMySQL.Executar(sql, True, True) Then
             erro += 1
         End If
-        sql = "optimize table saldo_diario"
-        If Not classMySQL.Executar(sql, True, True) Then
-            erro += 1
-        End If
         '--- END DEL OLD DATA
 
         'processar
-        Do While dt_first_day <> dt_last_day
+        Do While dt_first_day <= dt_last_day
 
             sql = "SELECT id_conta,conta_formatada,SUM(valor) AS valor,deb_cred, descricao_conta FROM diario_det, diario "
-            sql = sql & "WHERE diario.data BETWEEN '" & Format(dt_first_day, "yyyy-MM-dd") & "' AND '" & Format(dt_last_day, "yyyy-MM-dd") & "' AND diario.id=diario_det.id_diario "
+            sql = sql & "WHERE diario.data BETWEEN '" & Format(dt_first_day, "yyyy-MM-dd") & "' AND '" & Format(dt_first_day, "yyyy-MM-dd") & "' AND diario.id=diario_det.id_diario "
             sql = sql & " and id_conta>0 "
             sql = sql & "GROUP BY id_conta, deb_cred"
 
@@ -437,6 +433,8 @@ Module modLocal
             ProcessarSaldoDiario = True
             '--- COMMIT TRANSACTION
             classMySQL.Executar("COMMIT", True, True)
+            sql = "optimize table saldo_diario"
+            classMySQL.Executar(sql, True, True)
         Else
             ProcessarSaldoDiario = False
             '--- ROLLBACK TRANSACTION
@@ -673,8 +671,8 @@ Module modLocal
             End If
             rs.Close()
 
-            sql = "select conta_impressao from saldo_bmp where anomes=" & anomes & " and length(conta_impressao)=" & 2 & " ORDER BY conta_impressao"
-            sql = sql & " and tipo='" & tipo & "'"
+            sql = "select conta_impressao from saldo_bmp where anomes=" & anomes & " and length(conta_impressao)=" & 2
+            sql = sql & " and tipo='" & tipo & "' ORDER BY conta_impressao"
             If classMySQL.Consultar(sql, rs, True, True) Then
                 Do While Not rs.EOF
 
@@ -695,12 +693,15 @@ Module modLocal
                             sql = sql & "credito=" & SetDoubleMySQL(rs1.Fields("credito").Value) & ","
                         End If
                         If Not IsDBNull(rs1.Fields("saldo_atual").Value) Then
-                            sql = sql & "saldo_atual=" & SetDoubleMySQL(rs1.Fields("saldo_atual").Value)
+                            sql = sql & "saldo_atual=" & SetDoubleMySQL(rs1.Fields("saldo_atual").Value) & ","
                         End If
-                        sql = sql & " where conta_impressao='" & rs.Fields("conta_impressao").Value & "' and anomes=" & anomes
-                        sql = sql & " and tipo='" & tipo & "'"
-                        sql = sql & " and anomes=" & anomes
-                        classMySQL.Executar(sql, True, True)
+                        If Not sql.EndsWith("set ") Then
+                            sql = sql.TrimEnd(","c)
+                            sql = sql & " where conta_impressao='" & rs.Fields("conta_impressao").Value & "' and anomes=" & anomes
+                            sql = sql & " and tipo='" & tipo & "'"
+                            sql = sql & " and anomes=" & anomes
+                            classMySQL.Executar(sql, True, True)
+                        End If
                         rs1.Close()
                     End If
 
@@ -783,13 +784,13 @@ Module modLocal
         Dim rs As New ADODB.Recordset
         Dim rs_antigo As New ADODB.Recordset
 
-        sql = "select id,saldo_atual from saldo_diario where id_conta=" & id_conta & " and data<='" & Format(data, "yyyy-MM-dd") & "' order by desc limit 1"
+        sql = "select id,data,saldo_atual from saldo_diario where id_conta=" & id_conta & " and data<='" & Format(data, "yyyy-MM-dd") & "' order by data desc limit 1"
         If classMySQL.Consultar(sql, rs, True, True) Then
             If rs.RecordCount > 0 Then
                 If rs.Fields("data").Value = data Then
                     sql = "update saldo_diario set "
-                    sql = sql & "debito="
-                    sql = sql & "credito="
+                    sql = sql & "debito=debito,"
+                    sql = sql & "credito=credito,"
                     sql = sql & "saldo_atual=(saldo_anterior+debito)-credito"
                     sql = sql & " where id=" & rs.Fields("id").Value
 
@@ -1167,10 +1168,10 @@ Module modLocal
                 ReDim Preserve linhas(linhas.Length - 2)
             End If
             'Excluir Tabela de Plano de Contas Referencial
-            erro = classMySQL.Executar("drop table if exists `" & strBD_PlanoContas & "`.`plano_contas_referencial`", True, True)
+            If blnPlanoUnico Then erro = classMySQL.Executar("drop table if exists `" & strBD_PlanoContas & "`.`plano_contas_referencial`", True, True)
 
             'Criar Tabela de Plano de Contas Referencial
-            erro = classMySQL.Executar("CREATE TABLE " & _
+            erro = classMySQL.Executar("CREATE TABLE IF NOT EXISTS " & _
                                        "`" & strBD_PlanoContas & "`.`plano_contas_referencial` (" & _
                                        "`id` varchar(10) DEFAULT NULL," & _
                                        "`descricao` varchar(200) DEFAULT NULL," & _
