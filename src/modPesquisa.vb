@@ -84,7 +84,8 @@ Module modPesquisa
          {"Conta", "E"}, _
          {"Valor", "E"}, _
          {"D/C", "E"}, _
-         {"Cód HP", "Descrição HP"}, _
+         {"Cód HP", "E"}, _
+         {"Descrição HP", "E"}, _
          {"Origem", "E"}, _
          {"R", "E"}, _
          {"S", "E"}, _
@@ -238,7 +239,7 @@ Module modPesquisa
         If pCriterioOpcional.Length > 0 Then
             pesquisa.p4CriterioOpcional = pCriterioOpcional & IIf(Not blnPlanoUnico, " and (id_empresa=" & intIdEmpresa & " or (id_empresa=0 and grau<=5))", "")
         Else
-            pesquisa.p4CriterioOpcional = IIf(Not blnPlanoUnico, "id_empresa=" & intIdEmpresa, "")
+            pesquisa.p4CriterioOpcional = IIf(Not blnPlanoUnico, "(id_empresa=" & intIdEmpresa & " or (id_empresa=0 and grau<=5))", "")
         End If
 
         ' The list is ordered by conta_impressao, which is not one of the displayed columns.
