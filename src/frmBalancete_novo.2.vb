@@ -230,6 +230,7 @@ Partial Public Class frmBalancete_novo
         If Microsoft.VisualBasic.Right(strAndSQL, 1) = "," Then
             strAndSQL = Microsoft.VisualBasic.Left(strAndSQL, strAndSQL.Length - 1)
         End If
+        If Microsoft.VisualBasic.Right(strAndSQL, 1) = "(" Then strAndSQL &= "NULL"
         strAndSQL = strAndSQL & ")"
 
         '-------------------------------------------------------------

@@ -128,6 +128,7 @@ Partial Public Class frmBalancete_novo
         If Microsoft.VisualBasic.Right(wheresql2, 1) = "," Then
             wheresql2 = Microsoft.VisualBasic.Left(wheresql2, wheresql2.Length - 1)
         End If
+        If Microsoft.VisualBasic.Right(wheresql2, 1) = "(" Then wheresql2 &= "NULL"
         wheresql2 = wheresql2 & ")"
 
         If chkConta.Checked Then

@@ -71,6 +71,7 @@ Partial Public Class frmBalancete_novo
         If Microsoft.VisualBasic.Right(filtro_grau, 1) = "," Then
             filtro_grau = Microsoft.VisualBasic.Left(filtro_grau, filtro_grau.Length - 1)
         End If
+        If Microsoft.VisualBasic.Right(filtro_grau, 1) = "(" Then filtro_grau &= "NULL"
         filtro_grau += ")"
 
 

@@ -90,6 +90,7 @@ Partial Public Class frmBalancete_novo
         If Strings.Right(strCondicaoGrau, 1) = "," Then
             strCondicaoGrau = Strings.Left(strCondicaoGrau, strCondicaoGrau.Length - 1)
         End If
+        If Strings.Right(strCondicaoGrau, 1) = "(" Then strCondicaoGrau &= "NULL"
         strCondicaoGrau &= ")"
 
         Dim cryRptSaldo As ReportDocument, strLivro As String, strTitulo As String

@@ -240,8 +240,7 @@ Partial Public Class frmRelBalancete
             sCondicaoGrau22 &= " and tipo='2'"
         End If
 
-        ' If no level box is checked this ends as "grau IN ()". That is invalid SQL, so the query
-        ' fails and the error message is shown.
+        ' If no level box is checked this ends as "grau IN (NULL)", which matches no row.
         sCondicaoGrau &= " and  grau IN ("
 
         If Me.chkGrau1.Checked = True Then
@@ -278,6 +277,7 @@ Partial Public Class frmRelBalancete
             sCondicaoGrau = Strings.Left(sCondicaoGrau, sCondicaoGrau.Length - 1)
         End If
 
+        If Strings.Right(sCondicaoGrau, 1) = "(" Then sCondicaoGrau &= "NULL"
         sCondicaoGrau &= ")"
 
         If Me.chkConta.Checked = True Then
@@ -455,6 +455,7 @@ Partial Public Class frmRelBalancete
             sCondicaoGrau = Strings.Left(sCondicaoGrau, sCondicaoGrau.Length - 1)
         End If
 
+        If Strings.Right(sCondicaoGrau, 1) = "(" Then sCondicaoGrau &= "NULL"
         sCondicaoGrau &= ")"
 
         If Me.chkConta.Checked = True Then

@@ -209,6 +209,7 @@ Partial Public Class frmRelBalancete
         If Strings.Right(strCondGrau, 1) = "," Then
             strCondGrau = Strings.Left(strCondGrau, strCondGrau.Length - 1)
         End If
+        If Strings.Right(strCondGrau, 1) = "(" Then strCondGrau &= "NULL"
         strCondGrau = strCondGrau & ")"
 
         If chkConta.Checked = True Then

@@ -70,6 +70,7 @@ Partial Public Class frmRelBalancete
             If Strings.Right(strSQLTpconta, 1) = "," Then
                 strSQLTpconta = Strings.Left(strSQLTpconta, strSQLTpconta.Length - 1)
             End If
+            If Strings.Right(strSQLTpconta, 1) = "(" Then strSQLTpconta &= "NULL"
             strSQLTpconta = strSQLTpconta & ")"
 
             If chkConta.Checked Then
