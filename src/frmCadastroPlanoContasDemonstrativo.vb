@@ -541,7 +541,7 @@ Public Class frmCadastroPlanoContasDemonstrativo
 
         Dim Arquivo As String = ""
         Dim strEnderecoDestino As String = ""
-        fbd.ShowDialog(Me)
+        If fbd.ShowDialog(Me) <> DialogResult.OK Then frm.Close() : Exit Sub
         strEnderecoDestino = fbd.SelectedPath
 
         ' An empty path, as when no folder was ever chosen, ends the export before any query runs.

@@ -13,12 +13,11 @@ Partial Public Class frmRelBalancete
     Private Sub ExportarAcumulado()
         Dim strArquivo As String = ""
         Dim strLocalArquivo As String = ""
-        fbd.ShowDialog(Me)
+        If fbd.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
 
         strLocalArquivo = fbd.SelectedPath
 
-        ' The dialog result is not checked, so only an empty path stops the export; cancelling
-        ' with a folder chosen earlier still exports there.
+        ' A cancelled dialog or an empty path stops the export.
         If strLocalArquivo.Length <= 0 Then
             MsgBox("Selecione o local onde será salvo o arquivo antes de continuar.", MsgBoxStyle.Exclamation, "Atenção!")
             Exit Sub

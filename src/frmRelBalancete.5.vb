@@ -13,7 +13,7 @@ Partial Public Class frmRelBalancete
         Dim strSufixoFile As String = ""
         Dim strLocalArquivoExcel As String = ""
         'Escolhe o local do arquivo
-        fbd.ShowDialog(Me)
+        If fbd.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
         strLocalArquivoExcel = fbd.SelectedPath
         Dim strSQLFiltros As String = "", strSQLTpconta As String = ""
 
@@ -146,7 +146,7 @@ Partial Public Class frmRelBalancete
         Dim strSufixoFile As String = ""
         Dim strLocalArquivoExcel As String = ""
         'Escolhe o local do arquivo
-        fbd.ShowDialog(Me)
+        If fbd.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
         strLocalArquivoExcel = fbd.SelectedPath
 
         ' Nothing is queried or saved unless a folder path is present.
