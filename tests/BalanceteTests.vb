@@ -99,6 +99,30 @@ Public Class BalanceteTests
         End Using
     End Sub
 
+    ' The accumulated export writes nothing when the folder dialog is cancelled or no level is ticked.
+    <Fact>
+    Public Sub AccumulatedExportWritesNothingWhenCancelledOrWithNoLevel()
+        Dim pasta = Janelas.PastaTemporaria()
+        Using janelas As New Janelas(pasta)
+            Dim bmp = AbrirBalancete(janelas)
+            bmp.chkAcumulado.Checked = True
+            bmp.dtpAcumuladoInicial.Value = New Date(2025, 12, 1)
+            bmp.dtpAcumuladoFinal.Value = New Date(2025, 12, 1)
+            bmp.btExportar.PerformClick()
+            IO.File.Delete(IO.Directory.GetFiles(pasta).Single())
+            janelas.Pasta = Nothing
+            bmp.btExportar.PerformClick()
+            janelas.Pasta = pasta
+            For Each grau In {bmp.chkGrau1, bmp.chkGrau2, bmp.chkGrau3, bmp.chkGrau4, bmp.chkGrau5, bmp.chkGrau6, bmp.chkGrau7}
+                grau.Checked = False
+            Next
+            bmp.btExportar.PerformClick()
+            Assert.Equal("Selecione ao menos um grau antes de continuar.", janelas.Mensagens.Last())
+            Assert.Empty(IO.Directory.GetFiles(pasta))
+        End Using
+        IO.Directory.Delete(pasta, True)
+    End Sub
+
     <Fact>
     Public Sub AnnualExportHasTheTwelveMonthsAndAnnualPrintTheirRows()
         Dim pasta = Janelas.PastaTemporaria()
@@ -169,10 +193,15 @@ Public Class BalanceteTests
             Dim xml = XDocument.Load(IO.Directory.GetFiles(pasta, "*.xml").Single())
             Assert.Equal({Caixa}, xml.Root.Elements("conta").Select(Function(c) c.Element("conta_impressao").Value))
 
-            bmp.lvConta.Items.Clear()
+            ' Looked up again, a listed account leaves the list until it is added again.
+            bmp.btPesqConta.PerformClick()
+            Janelas.Pesquisar(Caixa)
+            Assert.Empty(bmp.lvConta.Items)
+            Dim tecla = Sub(k As Keys) GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(bmp.txtConta, {New KeyEventArgs(k)})
             bmp.txtConta.Text = Capital
-            GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(bmp.txtConta, {New KeyEventArgs(Keys.Enter)})
+            tecla(Keys.Enter)
             Assert.Equal("CONTA " & Capital, bmp.txtDescricao.Text)
+            tecla(Keys.Right)
             bmp.btADDConta.PerformClick()
             bmp.btImprimir.PerformClick()
             Dim impressas = Janelas.Relatorio().DataSource.Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("conta_impressao"))).ToList()

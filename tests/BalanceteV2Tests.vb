@@ -21,6 +21,8 @@ Public Class BalanceteV2Tests
 
     <Fact>
     Public Sub ProcessarFillsSaldoBmpForTheMonthFromTheEntries()
+        ' A class with no account under it.
+        classMySQL.Executar("INSERT INTO ctb.plano_contas (conta, conta_impressao, descricao, grau, tipo, id_empresa) VALUES ('1200.0.00.00.00.0.000', '12', 'NÃO CIRCULANTE', 2, 'S', 1)")
         Using janelas As New Janelas()
             Dim rb = Abrir(janelas)
             Assert.Equal(New Date(2026, 1, 1), rb.dtpMesAno.Value.Date)
@@ -62,6 +64,11 @@ Public Class BalanceteV2Tests
             rb.btExportar.PerformClick()
             Assert.Equal("1250", Janelas.Planilha(pasta).Single(Function(l) l.Length > 0 AndAlso l(0) = Caixa)(3))
             IO.File.Delete(IO.Directory.GetFiles(pasta).Single())
+            ' A cancelled folder dialog writes no file.
+            janelas.Pasta = Nothing
+            rb.btExportar.PerformClick()
+            janelas.Pasta = pasta
+            Assert.Empty(IO.Directory.GetFiles(pasta))
             ' The societário book (its entries and the regulatory ones) reads its own table, bmp_s.
             Lancar(New Date(2026, 1, 15), 400, "S")
             rb.rbSocietario.Checked = True
@@ -111,6 +118,10 @@ Public Class BalanceteV2Tests
             Dim contas = Janelas.Relatorio().DataSource.Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("conta_impressao"))).ToList()
             Assert.Contains(Caixa, contas)
             Assert.All(contas, Sub(c) Assert.StartsWith("1111", c))
+            ' Looked up again, a listed account leaves the list until it is added again.
+            rb.btPesqConta.PerformClick()
+            Janelas.Pesquisar(Caixa)
+            Assert.Empty(rb.lvConta.Items)
         End Using
     End Sub
 End Class

@@ -110,6 +110,12 @@ Public Class CadastrosTests
             transf.btPesqContaSoma.PerformClick()
             Janelas.Pesquisar("GERAÇÃO")
             Assert.Equal({"6105.1.05", "SALÁRIOS", "TRANSFERÊNCIA PARA ATIVIDADE"}, {transf.txtContaLanctoImpressao.Text, transf.txtDescrContaDebito.Text, transf.txtHistorico.Text})
+            ' Another posting account, picked after clearing the loaded one, replaces its row.
+            transf.Button5.PerformClick()
+            transf.Button6.PerformClick()
+            Janelas.Pesquisar("GERAÇÃO")
+            transf.btSalvar.PerformClick()
+            Assert.Equal("6105.1", Banco.Valor("SELECT GROUP_CONCAT(conta_impressao) FROM ctb.transferencia_atividade"))
 
             transf.btExcluir.PerformClick()
             Assert.Equal("Registro excluído!", janelas.Mensagens.Last())
@@ -123,6 +129,9 @@ Public Class CadastrosTests
         classMySQL.Executar("INSERT INTO diario (id, data, anomes, tipo, id_origem) VALUES (901, '2026-01-31', 202601, 'R', 998)")
         classMySQL.Executar("INSERT INTO diario_det (id_diario, id_conta, conta_formatada, valor, deb_cred) VALUES " &
                             "(901, 1, '6105.1.05.01.01.1.001', 300, 'D'), (901, 2, '6105.2.08.01.01.1.001', 100, 'D'), (901, 3, '6105.4.05.01.01.1.001', 400, 'C')")
+        ' Pessoal also in Distribuição, in an entry of another origin.
+        classMySQL.Executar("INSERT INTO diario (id, data, anomes, tipo, id_origem) VALUES (902, '2026-01-31', 202601, 'R', 1)")
+        classMySQL.Executar("INSERT INTO diario_det (id_diario, id_conta, conta_formatada, valor, deb_cred) VALUES (902, 4, '6105.3.05.01.01.1.001', 100, 'D')")
         Using janelas As New Janelas()
             janelas.Entrar().MenuRelatoriosTransferenciaParaAtividades.PerformClick()
             Janelas.Processar()
@@ -132,7 +141,7 @@ Public Class CadastrosTests
             Dim rpt = Janelas.Abertas(Of Apoio.UI.frmRelatorio)().Last().cryRpt
             Assert.EndsWith("relTransferenciaAtividades.rpt", rpt.FileName)
             Assert.Equal({"6105.1.05.01.01.1.001", "6105.2.08.01.01.1.001", "6105.4.05.01.01.1.001"}, rpt.DataSource.Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("conta"))).OrderBy(Function(c) c))
-            Assert.Equal(300.0, CDbl(Banco.Valor("SELECT valor_geracao FROM rel_trans_atividades WHERE id_usuario = 999 AND atividade = 'Pessoal'")))
+            Assert.Equal("300.00/100.00/75.0000/25.0000", Banco.Valor("SELECT GROUP_CONCAT(CONCAT_WS('/', valor_geracao, valor_distribuicao, percentual_geracao, percentual_distribuicao)) FROM rel_trans_atividades WHERE id_usuario = 999 AND atividade = 'Pessoal'"))
             Assert.Equal(100.0, CDbl(Banco.Valor("SELECT valor_transmissao FROM rel_trans_atividades WHERE id_usuario = 999 AND atividade = 'Serv. Terceiros'")))
         End Using
     End Sub
@@ -144,9 +153,11 @@ Public Class CadastrosTests
         Dim arquivo = IO.Path.Combine(IO.Path.GetTempPath(), "importacao_" & Guid.NewGuid().ToString("N") & ".xls")
         Dim livro As New NPOI.HSSF.UserModel.HSSFWorkbook()
         Dim folha = livro.CreateSheet("Plan1")
-        For Each linha In {({"codigo", "nome", "valor"}), ({"1", "PARAFUSO", "2,50"}), ({"2", "PORCA", "1,25"})}
+        ' The "Depreciação Suspensa" column is left out; a second sheet holds more rows.
+        For Each linha In {({"codigo", "Depreciação Suspensa", "nome", "valor"}), ({"1", "N", "PARAFUSO", "2,50"}), ({"2", "N", "PORCA", "1,25"}), ({"3", "S", "ARRUELA", "0,10"})}
+            If linha(0) = "3" Then folha = livro.CreateSheet("Plan2")
             Dim r = folha.CreateRow(folha.PhysicalNumberOfRows)
-            For i = 0 To 2
+            For i = 0 To 3
                 r.CreateCell(i).SetCellValue(linha(i))
             Next
         Next
@@ -158,6 +169,7 @@ Public Class CadastrosTests
                 janelas.Entrar().ToolStripMenuItem2.PerformClick()
                 Janelas.Processar()
                 Dim imp = Janelas.Abertas(Of frmImportacaoTabelaExcel)().Single()
+                Assert.NotEmpty(imp.cmbTabela.Items)
                 Assert.Contains("nss", imp.cmbBD.Items.Cast(Of Object)().Select(Function(i) CStr(i)))
                 imp.cmbBD.SelectedItem = "nss"
                 Assert.Contains("teste_importacao", imp.cmbTabela.Items.Cast(Of Object)().Select(Function(i) CStr(i)))
@@ -165,7 +177,7 @@ Public Class CadastrosTests
                 imp.txtNomeArqImportacao.Text = arquivo
                 imp.btImportar.PerformClick()
                 Assert.Equal({"Apagar tudo?", "Importação Realizada com Sucesso"}, janelas.Mensagens)
-                Assert.Equal("1:PARAFUSO;2:PORCA", Banco.Valor("SELECT GROUP_CONCAT(CONCAT(codigo, ':', nome) ORDER BY codigo SEPARATOR ';') FROM nss.teste_importacao"))
+                Assert.Equal("1:PARAFUSO;2:PORCA;3:ARRUELA", Banco.Valor("SELECT GROUP_CONCAT(CONCAT(codigo, ':', nome) ORDER BY codigo SEPARATOR ';') FROM nss.teste_importacao"))
                 imp.btExcluir.PerformClick()
                 Assert.Equal(0L, CLng(Banco.Valor("SELECT COUNT(*) FROM nss.teste_importacao")))
             End Using

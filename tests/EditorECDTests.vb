@@ -69,6 +69,16 @@ Public Class EditorECDTests
             ecd.btRemoverSignatario.PerformClick()
             Assert.Equal("Signatário excluído com sucesso.", janelas.Mensagens.Last())
             Assert.Equal(0L, CLng(Banco.Valor("SELECT COUNT(*) FROM arquivos_ecd WHERE cod_registro = 'J930'")))
+            ' Saved again with no signatory chosen, a signatory's row leaves the others' rows alone.
+            For Each nome In {"Maria Contadora", "João Diretor", "Maria Contadora"}
+                If ecd.cboNomeSignatario_J930.Items.Count > 0 Then ecd.cboNomeSignatario_J930.SelectedIndex = 0
+                ecd.txtNomeSignatario_J930.Text = nome
+                ecd.txtCpfCnpj_J930.Text = If(nome = "João Diretor", "98765432100", "12345678909")
+                ecd.cboQualificacao_J930.SelectedIndex = 2
+                ecd.cboIndResponLegal_J930.SelectedIndex = 1
+                ecd.btnSalvar.PerformClick()
+            Next
+            Assert.Equal(1L, CLng(Banco.Valor("SELECT COUNT(*) FROM arquivos_ecd WHERE cod_registro = 'J930' AND layout_arquivo LIKE '%João Diretor%'")))
 
             ecd.btnFechar.PerformClick()
             Assert.False(ecd.Visible)

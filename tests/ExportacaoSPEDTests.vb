@@ -105,7 +105,19 @@ Public Class ExportacaoSPEDTests
     Public Sub FileHasEveryBlockAndItsCountersMatchItsLines()
         Dim ano = Now.Year - 1
         CriarAnoDeLancamentos(ano)
+        ' A balance sheet line at level 4 (Caixa's group) under its level-3 line; a result line and
+        ' its total, with the prior year's balance.
+        classMySQL.Executar("INSERT INTO ctb.plano_contas_referencial (id, descricao, somatorio, tipo, calculo, id_empresa) VALUES " &
+                            "('1.0.00.0', 'ATIVO', 'S', 'BP', '1.2.02.0', 1), ('1.2.00.0', 'NÃO CIRCULANTE', 'S', 'BP', '1.2.02.0', 1), ('1.2.01.0', 'REALIZÁVEL', 'S', 'BP', '1.2.02.0', 1), " &
+                            "('1.2.02.0', 'DEPÓSITOS', 'N', 'BP', '', 1), ('3.01.01.0', 'RECEITA', 'N', 'DRE', '', 1), ('3.99.00.0', 'RESULTADO', 'S', 'DRE', '3.01.01.0', 1)")
+        classMySQL.Executar("UPDATE ctb.plano_contas SET grupo_bp = '1.2.02.0' WHERE conta = '" & Caixa & "'")
+        classMySQL.Executar("INSERT INTO ctb.plano_contas (conta, conta_impressao, descricao, grau, tipo, id_empresa, grupo_dre) VALUES ('3111.1.01.01.01.1.001', '3111.1.01.01.01.1.001', 'RECEITA', 7, 'A', 1, '3.01.01.0')")
+        For Each saldo In {(ano - 1, -300), (ano, -500)}
+            ExecutarComParametros("INSERT INTO bmp_s (anomes, conta_formatada, grau, tipo_conta, saldo_atual) VALUES (@p0, '3111.1.01.01.01.1.001', 7, 'A', @p1)", saldo.Item1 * 100 + 13, saldo.Item2)
+        Next
         Dim linhas = Gerar("SPED", ano)
+        Assert.Contains(linhas, Function(l) l.StartsWith("|J100|1.2.02.0|D|4|1.2.01.0|"))
+        Assert.Contains(linhas, Function(l) l.StartsWith("|J150|") AndAlso l.Contains("|RESULTADO|300,00|C|500,00|C|"))
         For Each reg In {"0000", "0001", "0007", "0990", "I001", "I010", "I030", "I050", "I051", "I150", "I155", "I200", "I250", "I990",
                          "J001", "J005", "J100", "J800", "J900", "J930", "J990", "9001", "9900", "9990", "9999"}
             Assert.Contains(linhas, Function(l) RegistroDe(l) = reg)

@@ -154,6 +154,8 @@ Public Class PrincipalTests
             Dim principal = janelas.Entrar()
             modLocal.strWebServicesPath = servidor.Url & "webservice/"
             classMySQL.Executar("DELETE FROM ctb.transferencia_atividade")
+            ' Another company's referential row is left alone.
+            classMySQL.Executar("INSERT INTO ctb.plano_contas_referencial (id, descricao, tipo, id_empresa) VALUES ('9', 'DA EMPRESA 2', 'BP', 2)")
             principal.AtualizarPrédefiniçõesToolStripMenuItem.PerformClick()
             Janelas.Processar()
             Dim predefinicoes = Janelas.Abertas(Of frmAtualizarPreDefinicoes)().Single()
@@ -162,6 +164,8 @@ Public Class PrincipalTests
             Assert.Equal(2L, CLng(Banco.Valor("SELECT COUNT(*) FROM ctb.transferencia_atividade WHERE id_empresa = 1 AND id_conta_debito > 0 AND id_conta_credito > 0")))
             Assert.Equal(2L, CLng(Banco.Valor("SELECT COUNT(*) FROM ctb.transferencia_atv_soma WHERE id_empresa = 1")))
             Assert.Equal("1.1,1.2", Banco.Valor("SELECT calculo FROM ctb.plano_contas_referencial WHERE id = '1' AND id_empresa = 1"))
+            Assert.Equal("DA EMPRESA 2", Banco.Valor("SELECT descricao FROM ctb.plano_contas_referencial WHERE id_empresa = 2"))
+            classMySQL.Executar("DELETE FROM ctb.plano_contas_referencial WHERE id_empresa = 2")
             predefinicoes.Close()
             principal.Close()
         End Using

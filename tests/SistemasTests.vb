@@ -74,6 +74,15 @@ Public Class SistemasTests
             cadastro.ToolStripButton1.PerformClick()
             Assert.StartsWith("Existe uma conta configurada para esse sistema.", janelas.Mensagens.Single())
             Assert.Equal(3L, CLng(Banco.Valor("SELECT COUNT(*) FROM contabilizacao")))
+            ' Another system drops the account picked in the first one.
+            janelas.Mensagens.Clear()
+            cadastro.btBuscaContaSistema.PerformClick()
+            Janelas.Pesquisar("MATERIAL")
+            cadastro.cboSistemas.SelectedItem = "3 - Patrimônio"
+            cadastro.cboTipo.SelectedItem = "Imobilizado"
+            cadastro.ToolStripButton1.PerformClick()
+            Assert.Equal("O campo conta contábil do sistema é obrigátorio", janelas.Mensagens.Single().Trim())
+            Assert.Equal(3L, CLng(Banco.Valor("SELECT COUNT(*) FROM contabilizacao")))
 
             cadastro.dgvBlocoConta.CurrentCell = cadastro.dgvBlocoConta.Rows(0).Cells(2)
             cadastro.ToolStripButton2.PerformClick()
