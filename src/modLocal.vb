@@ -789,8 +789,6 @@ Module modLocal
             If rs.RecordCount > 0 Then
                 If rs.Fields("data").Value = data Then
                     sql = "update saldo_diario set "
-                    sql = sql & "debito=debito,"
-                    sql = sql & "credito=credito,"
                     sql = sql & "saldo_atual=(saldo_anterior+debito)-credito"
                     sql = sql & " where id=" & rs.Fields("id").Value
 
