@@ -126,17 +126,11 @@ Partial Public Class frmExportacaoSPEDContab
                     lstrLayout += "|"
                     lstrLayout += "|"
                     lstrLayout += "|"
-                ElseIf pVersaoArquivo = "5.00" Then
+                ElseIf pVersaoArquivo = "5.00" Or pVersaoArquivo = "6.00" Then
                     lstrLayout += "|" & RetirarCaracter(BuscarDadosEmpresa("fone"), "()-. ")
                     lstrLayout += "|" + BuscarDadosEmpresa("uf")
                     ' The CRC sequence is built as UF, then "/", the four-digit year of
                     ' dtpDataFinal, then "/", then txtNrControle.
-                    lstrLayout += "|" + BuscarDadosEmpresa("uf") & "/" & Format(dtpDataFinal.Value, "yyyy") & "/" & txtNrControle.Text
-                    lstrLayout += "|" & Format(dtpValidadeCRC.Value, "ddMMyyyy")
-                    lstrLayout += "|N|"
-                ElseIf pVersaoArquivo = "6.00" Then
-                    lstrLayout += "|" & RetirarCaracter(BuscarDadosEmpresa("fone"), "()-. ")
-                    lstrLayout += "|" + BuscarDadosEmpresa("uf")
                     lstrLayout += "|" + BuscarDadosEmpresa("uf") & "/" & Format(dtpDataFinal.Value, "yyyy") & "/" & txtNrControle.Text
                     lstrLayout += "|" & Format(dtpValidadeCRC.Value, "ddMMyyyy")
                     lstrLayout += "|N|"
