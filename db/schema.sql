@@ -176,7 +176,7 @@ CREATE TABLE IF NOT EXISTS ctb.plano_contas_antigo (
   conta_formatada varchar(30), descricao varchar(200), id_empresa int NOT NULL DEFAULT 0
 );
 CREATE TABLE IF NOT EXISTS ctb.plano_contas_referencial (
-  id varchar(10) NOT NULL, descricao varchar(200), somatorio char(1) DEFAULT 'N', tipo char(4),
+  id varchar(20) NOT NULL, descricao varchar(200), somatorio char(1) DEFAULT 'N', tipo char(4),
   calculo text, id_empresa int DEFAULT 0, KEY kid (id)
 );
 CREATE TABLE IF NOT EXISTS ctb.transferencia_atividade (

@@ -47,8 +47,13 @@ Public Class FrmConciliacaoContabil
         Dim ano_processado As String = Mid(txtMesAno.Text, 3, 4)
         Dim mes_processado As String = Mid(txtMesAno.Text, 1, 2)
 
-        ' The strings are converted to Integer. A partly typed competência cannot be converted,
-        ' and DaysInMonth throws.
+        ' The strings are converted to Integer. A partly typed or invalid competência is refused
+        ' first, as DaysInMonth would throw on it.
+        If Len(ano_processado) < 4 Or Not IsDate(ano_processado & "-" & mes_processado & "-01") Then
+            f.Close()
+            MsgBox("Informe uma competência válida (MM/AAAA).", MsgBoxStyle.Exclamation)
+            Exit Sub
+        End If
         Dim diasNoMes As Integer = DateTime.DaysInMonth(ano_processado, mes_processado)
         Dim dataInicial As String = ano_processado & "-" & mes_processado & "-" & "01"
         Dim dataFinal As String = ano_processado & "-" & mes_processado & "-" & diasNoMes
@@ -168,7 +173,7 @@ Public Class FrmConciliacaoContabil
         ' division NULL, which SUM skips.
         strSQL = strSQL & "SUM(((`ib`.`valor_imob` / `ib`.`quantidade`) * (`ib`.`quantidade` - COALESCE(`ib`.`quantb`, 0)))) valor_imob " & vbNewLine
         strSQL = strSQL & "FROM " & strBD_Imob & ".`imob` `ib` " & vbNewLine
-        strSQL = strSQL & "LEFT JOIN " & strBD_Imob & ".`plano_contas` ON (`ib`.`conta` LIKE CONCAT(LEFT(`plano_contas`.`id`, 9),'%')) " & vbNewLine
+        strSQL = strSQL & "LEFT JOIN " & strBD_Imob & ".`plano_contas` ON (`ib`.`conta` = `plano_contas`.`id`) " & vbNewLine
         strSQL = strSQL & "INNER JOIN `contabilizacao` `a` ON (`a`.`conta_sistema` = `ib`.`conta`)  " & vbNewLine
         strSQL = strSQL & "WHERE `tipo` = 'Imobilizado' " & vbNewLine
         strSQL = strSQL & "GROUP BY 1, 2, 3, 4 " & vbNewLine
@@ -217,7 +222,7 @@ Public Class FrmConciliacaoContabil
         ' Unlike the asset value, depreciation is rounded to cents per item before summing.
         strSQL = strSQL & " SUM(ROUND(((`depreciacao` / `quantidade`) * (`quantidade` - COALESCE(`quantb`, 0))),2)) depreciacao " & vbNewLine
         strSQL = strSQL & "FROM " & strBD_Imob & ".`imob` `ib` " & vbNewLine
-        strSQL = strSQL & "LEFT JOIN " & strBD_Imob & ".`plano_contas` ON (`ib`.`conta` LIKE CONCAT(LEFT(`plano_contas`.`id`, 9),'%')) " & vbNewLine
+        strSQL = strSQL & "LEFT JOIN " & strBD_Imob & ".`plano_contas` ON (`ib`.`conta` = `plano_contas`.`id`) " & vbNewLine
         strSQL = strSQL & "INNER JOIN `contabilizacao` `a` ON (`a`.`conta_sistema` = `ib`.`conta`)  " & vbNewLine
         strSQL = strSQL & "WHERE `tipo` = 'Depreciação' " & vbNewLine
         strSQL = strSQL & "GROUP BY LEFT(`ib`.`conta`, 9), `a`.`conta_contabilidade`, `a`.`descricao_contabilidade`, `a`.`descricao_sistema` " & vbNewLine
@@ -260,7 +265,7 @@ Public Class FrmConciliacaoContabil
         strSQL = "SELECT LEFT(`ib`.`conta`, 9) conta,  `a`.`conta_contabilidade`, `a`.`descricao_contabilidade`, `a`.`descricao_sistema`, " & vbNewLine
         strSQL = strSQL & " SUM(((COALESCE(`ib`.`valor_reav`, 0) / `ib`.`quantidade`) * (`ib`.`quantidade` - COALESCE(`ib`.`quantb`, 0)))) valor_reav " & vbNewLine
         strSQL = strSQL & "FROM " & strBD_Imob & ".`imob` `ib` " & vbNewLine
-        strSQL = strSQL & "LEFT JOIN " & strBD_Imob & ".`plano_contas` ON (`ib`.`conta` LIKE CONCAT(LEFT(`plano_contas`.`id`, 9),'%')) " & vbNewLine
+        strSQL = strSQL & "LEFT JOIN " & strBD_Imob & ".`plano_contas` ON (`ib`.`conta` = `plano_contas`.`id`) " & vbNewLine
         strSQL = strSQL & "INNER JOIN `contabilizacao` `a` ON (`a`.`conta_sistema` = `ib`.`conta`)  " & vbNewLine
         strSQL = strSQL & "WHERE `tipo` = 'Valor Novo Reposição (VNR)' " & vbNewLine
         strSQL = strSQL & "GROUP BY LEFT(`ib`.`conta`, 9), `a`.`conta_contabilidade`, `a`.`descricao_contabilidade`, `a`.`descricao_sistema` " & vbNewLine
@@ -304,7 +309,7 @@ Public Class FrmConciliacaoContabil
         strSQL = "SELECT LEFT(`ib`.`conta`, 9) conta,  `a`.`conta_contabilidade`, `a`.`descricao_contabilidade`, `a`.`descricao_sistema`, " & vbNewLine
         strSQL = strSQL & "SUM(ROUND(((COALESCE(`ib`.`depre_reav`, 0) / `ib`.`quantidade`) * (`ib`.`quantidade` - COALESCE(`ib`.`quantb`, 0))),2)) depre_reav " & vbNewLine
         strSQL = strSQL & "FROM " & strBD_Imob & ".`imob` `ib` " & vbNewLine
-        strSQL = strSQL & "LEFT JOIN " & strBD_Imob & ".`plano_contas` ON (`ib`.`conta` LIKE CONCAT(LEFT(`plano_contas`.`id`, 9),'%')) " & vbNewLine
+        strSQL = strSQL & "LEFT JOIN " & strBD_Imob & ".`plano_contas` ON (`ib`.`conta` = `plano_contas`.`id`) " & vbNewLine
         strSQL = strSQL & "INNER JOIN `contabilizacao` `a` ON (`a`.`conta_sistema` = `ib`.`conta`)  " & vbNewLine
         ' The spaces marked ChrW(160) are no-break spaces. The text must match the stored tipo
         ' exactly, and the header and group label below repeat them.
@@ -503,7 +508,8 @@ Public Class FrmConciliacaoContabil
                         ' The match relies on the '' stored for null fields at insert time.
                         strSQL = strSQL & "WHERE cod_ordem = '" & TextoSql(rs.Fields("cod_ordem").Value.ToString) & "' " & vbNewLine
                         strSQL = strSQL & "AND sub_ordem = '" & TextoSql(rs.Fields("sub_ordem").Value.ToString) & "' " & vbNewLine
-                        strSQL = strSQL & "AND conta = '" & TextoSql(rs.Fields("conta").Value.ToString) & "' "
+                        strSQL = strSQL & "AND conta = '" & TextoSql(rs.Fields("conta").Value.ToString) & "' " & vbNewLine
+                        strSQL = strSQL & "AND tipo = '" & TextoSql(tippo) & "' "
                         classMySQL.Executar(strSQL, True, True, 0)
 
                     End If

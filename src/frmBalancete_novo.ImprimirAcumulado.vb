@@ -303,10 +303,10 @@ Partial Public Class frmBalancete_novo
             sSQL &= " from bmp_2 "
         End If
 
-        If chkSemEncerramento.Checked Then
-            ' With this option the range runs to period 13 of the final year and skips month 12 of
-            ' that year. For example, 01/2024 to 12/2024 sums anomes 202401 to 202413 except
-            ' 202412.
+        If chkSemEncerramento.Checked And dtpAcumuladoFinal.Value.Month = 12 Then
+            ' With this option and a December final month the range runs to period 13 of the final
+            ' year and skips month 12 of that year. For example, 01/2024 to 12/2024 sums anomes
+            ' 202401 to 202413 except 202412.
             sSQL &= " where anomes >=" & Format(dtpAcumuladoInicial.Value, "yyyyMM") & " And anomes <= " & _
                     Year(dtpAcumuladoFinal.Value) & "13"
 

@@ -51,7 +51,7 @@ Public Class frmCadastroPlanoContasDemonstrativo
         txtDescricao.ReadOnly = False
         cmbSomatorio.Enabled = True
 
-        Dim strSQL As String = "select distinct id, descricao from " & strBD_PlanoContas & ".plano_contas_referencial where tipo = '" & tipo & "' and somatorio = 'S' " & _
+        Dim strSQL As String = "select distinct id, descricao from " & strBD_PlanoContas & ".plano_contas_referencial where tipo = '" & tipo & "' and somatorio = 'S' " & IIf(blnPlanoUnico = False, " AND id_empresa = " & intIdEmpresa, "") & _
                                  " order by id  "
 
         Dim rst As New ADODB.Recordset
@@ -64,8 +64,8 @@ Public Class frmCadastroPlanoContasDemonstrativo
             If rst.RecordCount > 0 Then
                 Do While Not rst.EOF
                     ' Each entry is the id padded to 10 characters, then "- ", then the
-                    ' description, e.g. "1.01      - Ativo". Mid(text, 1, 10) gives the padded id,
-                    ' and the description starts at position 13.
+                    ' description, e.g. "1.01      - Ativo". The text before the first "- " gives
+                    ' the (padded) id, and the description follows it.
                     cmb.Items.Add(rst.Fields("id").Value.ToString.PadRight(10, " ") & "- " & rst.Fields("descricao").Value.ToString())
 
                     rst.MoveNext()
@@ -113,11 +113,11 @@ Public Class frmCadastroPlanoContasDemonstrativo
                 chkSelecionaTudo.Checked = False
             End If
             ' If the search found nothing, the fields are filled from the combo text instead. Mid
-            ' from 12 picks up the space after "-", which Trim removes. Somatorio is "S" because
-            ' the combo lists only total lines.
+            ' from the first "- " picks up the space after "-", which Trim removes. Somatorio is
+            ' "S" because the combo lists only total lines.
             If Trim(Me.txtCodigoString.Text) = "" Then
-                Me.txtCodigoString.Text = Mid(Me.cboContasCalculo.Text, 1, 10)
-                Me.txtDescricao.Text = Trim(Mid(Me.cboContasCalculo.Text, 12, Len(Me.cboContasCalculo.Text)))
+                Me.txtCodigoString.Text = Split(Me.cboContasCalculo.Text, "- ")(0)
+                Me.txtDescricao.Text = Trim(Mid(Me.cboContasCalculo.Text, InStr(Me.cboContasCalculo.Text, "- ") + 1))
                 Me.cmbSomatorio.SelectedItem = "S"
                 Me.txtCodigoString.ReadOnly = True
                 Me.txtDescricao.ReadOnly = True
@@ -157,7 +157,7 @@ Public Class frmCadastroPlanoContasDemonstrativo
             IdCod = Mid(IdCod.Replace(".", "").Replace("0", "").Trim, 1, 2)
         End If
         strSQL = "SELECT * FROM `" + strBD_PlanoContas + "`.`plano_contas_referencial`  "
-        strSQL += " WHERE tipo = '" & t & "' And Somatorio = 'N' "
+        strSQL += " WHERE tipo = '" & t & "' And Somatorio = 'N' " & IIf(blnPlanoUnico = False, " AND id_empresa = " & intIdEmpresa, "")
         ' Both branches compare only the first digit, so the list holds the accounts of the same
         ' first-level group as the selected line.
         If Len(IdCod) = 1 Then
@@ -322,18 +322,19 @@ Public Class frmCadastroPlanoContasDemonstrativo
 
         If (Me.cboContasCalculo.SelectedIndex > 0 And Trim(txtCalculo.Text) <> "") Or txtCodigoPrincipal.Text.Length > 0 Then
             strSQL = "UPDATE `" + strBD_PlanoContas + "`.`plano_contas_referencial` "
-            strSQL += " SET calculo = '" & EscaparSQL(Trim(txtCalculo.Text)) & "' "
-            strSQL += " WHERE ID = '" & EscaparSQL(Trim(Mid(Me.cboContasCalculo.Text, 1, 10))) & "' AND tipo = '" & t & "'"
+            strSQL += " SET calculo = '" & EscaparSQL(Trim(txtCalculo.Text)) & "', descricao = '" & EscaparSQL(Trim(txtDescricao.Text)) & "', somatorio = '" & EscaparSQL(Trim(cmbSomatorio.Text)) & "' "
+            ' A line picked in the combo comes first; else the one loaded through LocalizarGrupo.
+            strSQL += " WHERE ID = '" & EscaparSQL(IIf(Me.cboContasCalculo.SelectedIndex > 0, Trim(Split(Me.cboContasCalculo.Text, "- ")(0)), Trim(txtCodigoPrincipal.Text))) & "' AND tipo = '" & t & "'"
             ' Without a single shared chart, rows belong to a company, so every statement that
             ' reads or writes by id also filters on intIdEmpresa.
             If Not blnPlanoUnico Then
                 strSQL += " AND id_empresa = " & intIdEmpresa & " "
             End If
         Else
-            ' The existence check matches on id alone, across all tipos and companies. A new line
-            ' starts with an empty formula, which is later set through the update branch.
+            ' The existence check matches on id, tipo and (without a single shared chart) company.
+            ' A new line starts with an empty formula, which is later set through the update branch.
             strSQL = "SELECT * FROM `" + strBD_PlanoContas + "`.`plano_contas_referencial`  "
-            strSQL += " WHERE id = '" & EscaparSQL(Trim(Me.txtCodigoString.Text)) & "' "
+            strSQL += " WHERE id = '" & EscaparSQL(Trim(Me.txtCodigoString.Text)) & "' AND tipo = '" & t & "' " & IIf(blnPlanoUnico = False, " AND id_empresa = " & intIdEmpresa, "")
             If Consultar(strSQL, rst2, True, True) Then
                 If rst2.RecordCount = 0 Then
                     strSQL = " INSERT `" + strBD_PlanoContas + "`.`plano_contas_referencial` "
@@ -345,6 +346,9 @@ Public Class frmCadastroPlanoContasDemonstrativo
                     If Not blnPlanoUnico Then
                         strSQL += " ,id_empresa = " & intIdEmpresa & " "
                     End If
+                Else
+                    MsgBox("O código já está cadastrado.", MsgBoxStyle.Information, "Atenção")
+                    Exit Sub
                 End If
             End If
         End If
@@ -383,7 +387,7 @@ Public Class frmCadastroPlanoContasDemonstrativo
         ' carrega id
         If Me.cboContasCalculo.SelectedIndex > 0 Then
             ' A line chosen in the combo takes priority over a code typed in the text box.
-            ID = Trim(Mid(Me.cboContasCalculo.Text, 1, 10))
+            ID = Trim(Split(Me.cboContasCalculo.Text, "- ")(0))
         Else
             ID = Trim(Me.txtCodigoString.Text)
         End If
@@ -498,8 +502,8 @@ Public Class frmCadastroPlanoContasDemonstrativo
             Dim resp As Integer
             resp = MsgBox("Deseja excluir o grupo?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Confirmação de exclusão")
             If resp = MsgBoxResult.Yes Then
-                ' Matches on id alone, so rows with this id under any tipo or company are deleted.
-                Dim strSql As String = "delete from " & strBD_PlanoContas & ".plano_contas_referencial where id='" & EscaparSQL(Me.txtCodigoString.Text) & "'"
+                ' Only the row of the checked tipo (and, without a single shared chart, company).
+                Dim strSql As String = "delete from " & strBD_PlanoContas & ".plano_contas_referencial where id='" & EscaparSQL(Me.txtCodigoString.Text) & "' and tipo='" & IIf(rdoBP.Checked, "BP", IIf(rdoDRE.Checked, "DRE", "DMPL")) & "'" & IIf(blnPlanoUnico = False, " and id_empresa=" & intIdEmpresa, "")
                 If Executar(strSql, True, True, 0) Then
                     MsgBox("Registro excluído com sucesso.", MsgBoxStyle.Information, "Confirmação")
                     LimparForm(Me)
@@ -571,7 +575,7 @@ Public Class frmCadastroPlanoContasDemonstrativo
                 MensagemCabecalho += "DMPL"
         End Select
 
-        strSQL = "SELECT *  FROM `" + strBD_PlanoContas + "`.`plano_contas_referencial` WHERE tipo = '" & pTipo & "' ORDER BY id  "
+        strSQL = "SELECT *  FROM `" + strBD_PlanoContas + "`.`plano_contas_referencial` WHERE tipo = '" & pTipo & "' " & IIf(blnPlanoUnico = False, " AND id_empresa = " & intIdEmpresa, "") & " ORDER BY id  "
 
         If Consultar(strSQL, rstPCRef, True, True) Then
             ' A backslash is added only when the folder lacks one, giving e.g.

@@ -304,6 +304,7 @@ Partial Public Class frmExportacaoSPEDContab
             ' I250 output.
             lstrSQL &= "AND LEFT(`conta_formatada`, 1) NOT IN ('4', '5') "
         End If
+        lstrSQL &= "ORDER BY c.id "
 
         Consultar(lstrSQL, lrsBalancoSPED, True, True)
 

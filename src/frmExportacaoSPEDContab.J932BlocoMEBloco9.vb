@@ -253,7 +253,7 @@ Partial Public Class frmExportacaoSPEDContab
                     pstrSQL = "SELECT * FROM `" & integracaoContabil & "`.ctb_saldos_societario"
                     pstrSQL &= " WHERE periodo BETWEEN '" & Format(dtpDataInicial.Value, "yyyy-MM-dd") & "' AND '" & Format(dtpDataFinal.Value, "yyyy-MM-dd") & "'"
                     pstrSQL &= " AND conta = '" & pconta & "'"
-                    pstrSQL &= " ORDER BY periodo LIMIT 1"
+                    pstrSQL &= " ORDER BY periodo DESC LIMIT 1"
                     Consultar(pstrSQL, rstSaldos, True, True)
                     If rstSaldos.RecordCount > 0 Then
                         pSaldoAtu = ValidarCampo(rstSaldos.Fields("saldoatual"))

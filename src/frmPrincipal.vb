@@ -719,7 +719,7 @@ Public Class frmPrincipal
             If MsgBox("O arquivo necessário para realização da assistência remota não existe na pasta do sistema!" & vbCrLf & vbCrLf & "Deseja fazer o download do arquivo agora?", vbCritical Or vbQuestion Or vbYesNo) = vbYes Then
                 Dim f As frmDownload = New frmDownload
                 f.Show(Me)
-                DownloadFile("http://downloads.example/update/TeamViewerQS/TeamViewerQS_pt-idcjpcn7zq.exe", arquivo, f.ProgressBar1, f.Label1, f.Label2, False, "", "", "")
+                DownloadFile("https://downloads.example/update/TeamViewerQS/TeamViewerQS_pt-idcjpcn7zq.exe", arquivo, f.ProgressBar1, f.Label1, f.Label2, False, "", "", "")
                 f.Close()
             End If
         End If

@@ -70,7 +70,10 @@ Partial Public Class frmRelBalancete
             If Strings.Right(strSQLTpconta, 1) = "," Then
                 strSQLTpconta = Strings.Left(strSQLTpconta, strSQLTpconta.Length - 1)
             End If
-            If Strings.Right(strSQLTpconta, 1) = "(" Then strSQLTpconta &= "NULL"
+            If Strings.Right(strSQLTpconta, 1) = "(" Then
+                MsgBox("Selecione ao menos um grau antes de continuar.", MsgBoxStyle.Exclamation, "Atenção!")
+                Exit Sub
+            End If
             strSQLTpconta = strSQLTpconta & ")"
 
             If chkConta.Checked Then

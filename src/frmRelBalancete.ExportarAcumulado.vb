@@ -208,7 +208,10 @@ Partial Public Class frmRelBalancete
         If Strings.Right(strCondGrau, 1) = "," Then
             strCondGrau = Strings.Left(strCondGrau, strCondGrau.Length - 1)
         End If
-        If Strings.Right(strCondGrau, 1) = "(" Then strCondGrau &= "NULL"
+        If Strings.Right(strCondGrau, 1) = "(" Then
+            MsgBox("Selecione ao menos um grau antes de continuar.", MsgBoxStyle.Exclamation, "Atenção!")
+            Exit Sub
+        End If
         strCondGrau = strCondGrau & ")"
 
         If chkConta.Checked = True Then

@@ -8,8 +8,8 @@ Module modLocal
     Public intIdEmpresa As Integer
     Public intNegocioEmpresa As Integer
     Public strBD_PlanoContas As String
-    Public senha_admin As String = "<ADMIN_PASSWORD>"
-    Public senha_selteza As String = "selteza" & Now.Year & "*"
+    Public senha_admin As String = System.Configuration.ConfigurationManager.AppSettings("senha_admin")
+    Public senha_selteza As String = System.Configuration.ConfigurationManager.AppSettings("senha_selteza")
     Public nomeSistema As String = "CTB.NET"
     Public strWebServicesPath As String = System.Configuration.ConfigurationManager.AppSettings("strWebServicesPath")
     ''' <summary>

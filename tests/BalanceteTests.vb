@@ -78,9 +78,18 @@ Public Class BalanceteTests
         End Using
     End Sub
 
-    ' Without the closing: December's movement less the closing entries (origin 996).
+    ' Without the closing: December's movement less the closing entries (origin 996); a range
+    ' ending before December sums its own months only.
     <Fact>
     Public Sub AccumulatedPrintWithoutClosingLeavesTheClosingEntriesOut()
+        Using janelas As New Janelas()
+            Dim bmp = AbrirBalancete(janelas)
+            bmp.chkAcumulado.Checked = True
+            bmp.dtpAcumuladoInicial.Value = New Date(2026, 1, 1)
+            bmp.dtpAcumuladoFinal.Value = New Date(2026, 1, 1)
+            bmp.btImprimir.PerformClick()
+        End Using
+        classMySQL.Conectar()
         classMySQL.Executar("UPDATE config SET valor = '202612' WHERE chave = 'ano_mes'")
         Lancar(New Date(2026, 12, 10), 400)
         Lancar(New Date(2026, 12, 31), 90)
@@ -96,6 +105,10 @@ Public Class BalanceteTests
             Dim rpt = Janelas.Relatorio()
             Assert.Equal(400.0, CDbl(Linha(rpt, Caixa)("debito")))
             Assert.Equal(1, CInt(rpt.Parameters("pAcumuladoMesAberto")))
+            bmp.dtpAcumuladoInicial.Value = New Date(2026, 1, 1)
+            bmp.dtpAcumuladoFinal.Value = New Date(2026, 1, 1)
+            bmp.btImprimir.PerformClick()
+            Assert.Equal(1250.0, CDbl(Linha(Janelas.Relatorio(), Caixa)("debito")))
         End Using
     End Sub
 

@@ -69,6 +69,21 @@ Public Class BalanceteV2Tests
             rb.btExportar.PerformClick()
             janelas.Pasta = pasta
             Assert.Empty(IO.Directory.GetFiles(pasta))
+            ' With no level ticked it says so and writes no file.
+            Dim graus = {rb.chkGrau1, rb.chkGrau2, rb.chkGrau3, rb.chkGrau4, rb.chkGrau5, rb.chkGrau6, rb.chkGrau7}
+            Dim semGrau = Sub()
+                              Dim marcados = graus.Select(Function(g) g.Checked).ToArray()
+                              For Each grau In graus
+                                  grau.Checked = False
+                              Next
+                              rb.btExportar.PerformClick()
+                              Assert.Equal("Selecione ao menos um grau antes de continuar.", janelas.Mensagens.Last())
+                              Assert.Empty(IO.Directory.GetFiles(pasta))
+                              For i = 0 To graus.Length - 1
+                                  graus(i).Checked = marcados(i)
+                              Next
+                          End Sub
+            semGrau()
             ' The societário book (its entries and the regulatory ones) reads its own table, bmp_s.
             Lancar(New Date(2026, 1, 15), 400, "S")
             rb.rbSocietario.Checked = True
@@ -89,6 +104,8 @@ Public Class BalanceteV2Tests
             Assert.Equal(1250.0, Valor(rpt.DataSource, Caixa, "saldo_reg"))
             rb.btExportar.PerformClick()
             Assert.Equal("1250", Janelas.Planilha(pasta).Single(Function(l) l.Length > 0 AndAlso l(0) = Caixa)(2))
+            IO.File.Delete(IO.Directory.GetFiles(pasta).Single())
+            semGrau()
         End Using
         IO.Directory.Delete(pasta, True)
     End Sub

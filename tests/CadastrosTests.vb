@@ -13,6 +13,8 @@ Public Class CadastrosTests
     <Fact>
     Public Sub DemonstrativoSavesLoadsCalculatesExportsAndDeletes()
         classMySQL.Executar("DELETE FROM ctb.plano_contas_referencial")
+        ' Another company's lines, which this company's charts leave out.
+        classMySQL.Executar("INSERT INTO ctb.plano_contas_referencial (id, descricao, somatorio, tipo, calculo, id_empresa) VALUES ('1.03', 'OUTRA', 'N', 'BP', '', 2), ('9', 'OUTRA', 'S', 'BP', '', 2)")
         Dim pasta = Janelas.PastaTemporaria()
         Using janelas As New Janelas(pasta)
             janelas.Entrar().PlanoDeCódigosDemonstrativosToolStripMenuItem.PerformClick()
@@ -20,18 +22,28 @@ Public Class CadastrosTests
             Dim dem = Janelas.Abertas(Of frmCadastroPlanoContasDemonstrativo)().Single()
             dem.btSalvar.PerformClick()
             Assert.Equal({"A conta é obrigatória."}, janelas.Mensagens)
-            For Each linha In {({"1", "S", "ATIVO"}), ({"1.01", "N", "CAIXA"}), ({"1.02", "N", "BANCOS"})}
+            ' The last line's code passes ten characters with its dots; a code of another type may
+            ' repeat one, a code of the same type may not.
+            For Each linha In {({"1", "S", "ATIVO"}), ({"1.01", "N", "CAIXA"}), ({"1.02", "N", "BANCOS"}), ({"1.01.01.01.01", "S", "CAIXA GERAL"}), ({"1.02", "N", "OUTRO"})}
                 dem.btNovo.PerformClick()
                 dem.txtCodigoString.Text = linha(0)
                 dem.cmbSomatorio.SelectedItem = linha(1)
                 dem.txtDescricao.Text = linha(2)
                 dem.btSalvar.PerformClick()
             Next
-            Assert.Equal(3L, CLng(Banco.Valor("SELECT COUNT(*) FROM ctb.plano_contas_referencial WHERE tipo = 'BP' AND id_empresa = 1")))
+            Assert.Equal("O código já está cadastrado.", janelas.Mensagens.Last())
+            Assert.Equal(4L, CLng(Banco.Valor("SELECT COUNT(*) FROM ctb.plano_contas_referencial WHERE tipo = 'BP' AND id_empresa = 1")))
+            dem.rdoDRE.Checked = True
+            dem.txtCodigoString.Text = "1.02"
+            dem.cmbSomatorio.SelectedItem = "N"
+            dem.txtDescricao.Text = "RECEITAS"
+            dem.btSalvar.PerformClick()
+            Assert.Equal("RECEITAS", Banco.Valor("SELECT descricao FROM ctb.plano_contas_referencial WHERE id = '1.02' AND tipo = 'DRE'"))
 
             ' The total line: the codes ticked under "1" make its calculation.
             dem.rdoDRE.Checked = True
             dem.rdoBP.Checked = True
+            Assert.Equal(3, dem.cboContasCalculo.Items.Count)
             dem.cboContasCalculo.SelectedIndex = 1
             Assert.Equal({"1.01", "1.02"}, dem.lvListaPlanoContasReferencial.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text))
             dem.chkSelecionaTudo.Checked = True
@@ -41,6 +53,14 @@ Public Class CadastrosTests
             dem.btSalvar.PerformClick()
             Assert.Equal({"Registro(s) gravado(s) com sucesso."}, janelas.Mensagens)
             Assert.Equal("1.01,1.02", Banco.Valor("SELECT calculo FROM ctb.plano_contas_referencial WHERE id = '1'"))
+            janelas.Mensagens.Clear()
+            dem.cboContasCalculo.SelectedIndex = 2
+            Assert.Empty(janelas.Mensagens)
+            Assert.Equal({"1.01.01.01.01", "CAIXA GERAL"}, {dem.txtCodigoString.Text, dem.txtDescricao.Text})
+            dem.lvListaPlanoContasReferencial.Items(0).Checked = True
+            dem.btnCalcular.PerformClick()
+            dem.btSalvar.PerformClick()
+            Assert.Equal("1.01", Banco.Valor("SELECT calculo FROM ctb.plano_contas_referencial WHERE id = '1.01.01.01.01'"))
 
             ' A line of another type than the one checked loads, and checks its own.
             dem.btNovo.PerformClick()
@@ -49,19 +69,26 @@ Public Class CadastrosTests
             Janelas.Pesquisar("BANCOS")
             Assert.Equal({"1.02", "BANCOS"}, {dem.txtCodigoString.Text, dem.txtDescricao.Text})
             Assert.True(dem.rdoBP.Checked)
+            ' The loaded line is edited and saved.
+            dem.cmbSomatorio.SelectedItem = "N"
+            dem.txtDescricao.Text = "BANCOS CONTA MOVIMENTO"
+            dem.btSalvar.PerformClick()
+            Assert.Equal("BANCOS CONTA MOVIMENTO", Banco.Valor("SELECT descricao FROM ctb.plano_contas_referencial WHERE id = '1.02' AND tipo = 'BP'"))
+            dem.btLocalizar.PerformClick()
+            Janelas.Pesquisar("BANCOS")
 
             janelas.Mensagens.Clear()
             dem.btExportar.PerformClick()
             Assert.StartsWith("Arquivo ", janelas.Mensagens.Last())
             Using arquivo = IO.File.OpenRead(IO.Directory.GetFiles(pasta, "*.xlsx").Single())
                 Dim folha = New NPOI.XSSF.UserModel.XSSFWorkbook(arquivo).GetSheetAt(0)
-                Assert.Equal({"1", "1.01", "1.02"}, Enumerable.Range(5, 3).Select(Function(i) folha.GetRow(i).GetCell(0).StringCellValue))
+                Assert.Equal({"1", "1.01", "1.01.01.01.01", "1.02"}, Enumerable.Range(5, folha.LastRowNum - 4).Select(Function(i) folha.GetRow(i).GetCell(0).StringCellValue))
                 Assert.Equal("1.01,1.02", folha.GetRow(5).GetCell(4).StringCellValue)
             End Using
 
             dem.btExcluir.PerformClick()
             Assert.Equal("Registro excluído com sucesso.", janelas.Mensagens.Last())
-            Assert.Equal(0L, CLng(Banco.Valor("SELECT COUNT(*) FROM ctb.plano_contas_referencial WHERE id = '1.02'")))
+            Assert.Equal("DRE", Banco.Valor("SELECT GROUP_CONCAT(tipo) FROM ctb.plano_contas_referencial WHERE id = '1.02'"))
         End Using
         IO.Directory.Delete(pasta, True)
     End Sub

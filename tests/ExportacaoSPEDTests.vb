@@ -115,7 +115,14 @@ Public Class ExportacaoSPEDTests
         For Each saldo In {(ano - 1, -300), (ano, -500)}
             ExecutarComParametros("INSERT INTO bmp_s (anomes, conta_formatada, grau, tipo_conta, saldo_atual) VALUES (@p0, '3111.1.01.01.01.1.001', 7, 'A', @p1)", saldo.Item1 * 100 + 13, saldo.Item2)
         Next
+        ' Two entries of one day whose lines the database hands back interleaved.
+        ExecutarComParametros("INSERT INTO diario (data, anomes, tipo) VALUES (@p0, @p1, 'R'), (@p0, @p1, 'R')", New Date(ano, 2, 5), ano * 100 + 2)
+        classMySQL.Executar("INSERT INTO diario_det (id_diario, id_conta, conta_formatada, valor, deb_cred, descricao_historico_padrao) " &
+                            "SELECT d.id, p.id, p.conta, 200, IF(p.conta = '" & Caixa & "', 'D', 'C'), 'TRANSFERÊNCIA' FROM ctb.plano_contas p, diario d " &
+                            "WHERE p.conta IN ('" & Caixa & "', '" & Capital & "') AND d.anomes = " & (ano * 100 + 2) & " ORDER BY p.conta, d.id")
         Dim linhas = Gerar("SPED", ano)
+        Dim lancamentos = linhas.Where(Function(l) RegistroDe(l) = "I200").Select(Function(l) l.Split("|"c)(2)).ToList()
+        Assert.Equal(lancamentos.Distinct().Count(), lancamentos.Count)
         Assert.Contains(linhas, Function(l) l.StartsWith("|J100|1.2.02.0|D|4|1.2.01.0|"))
         Assert.Contains(linhas, Function(l) l.StartsWith("|J150|") AndAlso l.Contains("|RESULTADO|300,00|C|500,00|C|"))
         For Each reg In {"0000", "0001", "0007", "0990", "I001", "I010", "I030", "I050", "I051", "I150", "I155", "I200", "I250", "I990",
@@ -169,7 +176,7 @@ Public Class ExportacaoSPEDTests
         Assert.Contains("|I155|113.01.4.1.08.00.017||100,00|D|60,00|20,00|140,00|D|", linhas)
         Assert.Contains(linhas, Function(l) l.StartsWith("|I200|5|1503" & ano & "|"))
         Assert.Contains(linhas, Function(l) l.StartsWith("|I250|611.01.1.1.01.00.001||300,00|D|"))
-        Assert.Contains(linhas, Function(l) RegistroDe(l) = "M025")
+        Assert.Contains(linhas, Function(l) l.StartsWith("|M025|113.01.4.1.08.00.017||1.01.01|100,00|D|140,00|D|"))
         ContadoresConferem(linhas)
     End Sub
 

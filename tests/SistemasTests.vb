@@ -101,6 +101,14 @@ Public Class SistemasTests
             Dim conciliacao = Janelas.Abertas(Of FrmConciliacaoContabil)().Single()
             Dim linhas = Function() conciliacao.dgvBlocoConta.Rows.Cast(Of DataGridViewRow)().Select(Function(r) r.Cells.Cast(Of DataGridViewCell)().Select(Function(c) Convert.ToString(c.Value)).ToArray()).ToList()
 
+            ' A partly typed competência is refused, and the wait window closes.
+            Dim competencia = conciliacao.txtMesAno.Text
+            conciliacao.txtMesAno.Text = "1"
+            conciliacao.btPorcessar.PerformClick()
+            Assert.Equal("Informe uma competência válida (MM/AAAA).", janelas.Mensagens.Single())
+            Assert.Empty(Janelas.Abertas(Of Apoio.UI.frmAguarde)())
+            janelas.Mensagens.Clear()
+            conciliacao.txtMesAno.Text = competencia
             conciliacao.btPorcessar.PerformClick()
             Dim almox = linhas().Single()
             Assert.Equal({Caixa, "1.01", "1.250,00", "1.200,00", "50,00"}, {almox(0), almox(2), almox(4), almox(5), almox(8)})
@@ -114,15 +122,25 @@ Public Class SistemasTests
             Assert.Equal(1, CInt(rpt.Parameters("pZebrado")))
             Assert.Equal(50.0, CDbl(rpt.DataSource.Rows(0)("diferenca")))
 
+            ' Plan accounts sharing the item's first nine digits don't repeat it.
+            classMySQL.Executar("INSERT INTO imob.plano_contas VALUES (1234567890, 'MÁQUINAS LEVES'), (1234567891, 'MÁQUINAS PESADAS')")
             conciliacao.rbImob.Checked = True
             conciliacao.btPorcessar.PerformClick()
             Dim imob = linhas().Single(Function(l) l(0) = Capital)
             Assert.Equal({"-1.250,00", "-600,00", "-650,00"}, {imob(4), imob(6), imob(8)})
 
+            ' The same order, sub-order and account in a second modelo (ODD), mapped to Capital.
+            classMySQL.Executar("INSERT INTO vida.cad_tipo_ordem VALUES ('V1', '100', 'ODD', 'MANUTENÇÃO')")
+            classMySQL.Executar("INSERT INTO vida.cad_conta VALUES ('V1', 'OBRA EM CURSO', 'ODD')")
+            classMySQL.Executar("INSERT INTO vida.cad_tipo_custo VALUES (1, 'ODD', 'D')")
+            classMySQL.Executar("INSERT INTO vida.lan_custo VALUES ('100', '1', 'V1', 'ODD', 300, '2026-01-20', 1)")
+            classMySQL.Executar("INSERT INTO contabilizacao SELECT p.id, c.sistema, c.id_conta_sistema, p.descricao, c.descricao_sistema, p.conta, c.conta_sistema, c.sistema_texto, 'ODD' " &
+                                "FROM contabilizacao c, ctb.plano_contas p WHERE c.tipo = 'ODI' AND p.conta = '" & Capital & "'")
             conciliacao.rbVida.Checked = True
             conciliacao.btPorcessar.PerformClick()
-            Dim vida = linhas().Single()
+            Dim vida = linhas().Single(Function(l) l(0) = Caixa)
             Assert.Equal({Caixa, "V1", "400,00", "850,00"}, {vida(0), vida(2), vida(7), vida(8)})
+            Assert.Equal("-300,00", linhas().Single(Function(l) l(0) = Capital)(7))
             Assert.Empty(janelas.Mensagens)
         End Using
     End Sub
