@@ -5,7 +5,10 @@ Imports NPOI.SS.UserModel
 ' The BMP trial balance (Relatórios › BMP), on a month of entries in the open month 01/2026.
 <Collection("banco")>
 Public Class BalanceteTests
+    Private ReadOnly banco As Banco
+
     Public Sub New(banco As Banco)
+        Me.banco = banco
         banco.Garantir()
         MesDeLancamentos()
     End Sub
@@ -89,7 +92,7 @@ Public Class BalanceteTests
             bmp.dtpAcumuladoFinal.Value = New Date(2026, 1, 1)
             bmp.btImprimir.PerformClick()
         End Using
-        classMySQL.Conectar()
+        banco.Garantir()
         classMySQL.Executar("UPDATE config SET valor = '202612' WHERE chave = 'ano_mes'")
         Lancar(New Date(2026, 12, 10), 400)
         Lancar(New Date(2026, 12, 31), 90)
